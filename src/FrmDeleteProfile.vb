@@ -28,13 +28,13 @@ Public Class FrmDeleteProfile
     ''' </summary>
     Private Sub 讀取圖形檔案()
         ' 設定按鈕圖片
-        imgBtn普通 = System.Drawing.Image.FromFile(Application.StartupPath & "\export\btn_bg_nor.png")
-        imgBtn經過 = System.Drawing.Image.FromFile(Application.StartupPath & "\export\btn_bg_over.png")
-        imgBtn按下 = System.Drawing.Image.FromFile(Application.StartupPath & "\export\btn_bg_press.png")
+        imgBtn普通 = System.Drawing.Image.FromFile(Application.StartupPath & "/export/btn_bg_nor.png")
+        imgBtn經過 = System.Drawing.Image.FromFile(Application.StartupPath & "/export/btn_bg_over.png")
+        imgBtn按下 = System.Drawing.Image.FromFile(Application.StartupPath & "/export/btn_bg_press.png")
 
-        btn_close_nor = System.Drawing.Image.FromFile(Application.StartupPath & "\export\btn_close_nor.png")
-        btn_close_over = System.Drawing.Image.FromFile(Application.StartupPath & "\export\btn_close_over.png")
-        btn_close_press = System.Drawing.Image.FromFile(Application.StartupPath & "\export\btn_close_press.png")
+        btn_close_nor = System.Drawing.Image.FromFile(Application.StartupPath & "/export/btn_close_nor.png")
+        btn_close_over = System.Drawing.Image.FromFile(Application.StartupPath & "/export/btn_close_over.png")
+        btn_close_press = System.Drawing.Image.FromFile(Application.StartupPath & "/export/btn_close_press.png")
     End Sub
 
 #Region "btnX"

@@ -20,13 +20,13 @@ Public Class FrmDeleteProfile1
     ''' Paths are relative to the executable's folder. A missing image throws here and aborts Load.
     ''' </summary>
     Private Sub 讀取圖形檔案()
-        imgBtn普通 = Image.FromFile(Application.StartupPath & "\export\btn_bg_nor.png")
-        imgBtn經過 = Image.FromFile(Application.StartupPath & "\export\btn_bg_over.png")
-        imgBtn按下 = Image.FromFile(Application.StartupPath & "\export\btn_bg_press.png")
+        imgBtn普通 = Image.FromFile(Application.StartupPath & "/export/btn_bg_nor.png")
+        imgBtn經過 = Image.FromFile(Application.StartupPath & "/export/btn_bg_over.png")
+        imgBtn按下 = Image.FromFile(Application.StartupPath & "/export/btn_bg_press.png")
 
-        btn_close_nor = Image.FromFile(Application.StartupPath & "\export\btn_close_nor.png")
-        btn_close_over = Image.FromFile(Application.StartupPath & "\export\btn_close_over.png")
-        btn_close_press = Image.FromFile(Application.StartupPath & "\export\btn_close_press.png")
+        btn_close_nor = Image.FromFile(Application.StartupPath & "/export/btn_close_nor.png")
+        btn_close_over = Image.FromFile(Application.StartupPath & "/export/btn_close_over.png")
+        btn_close_press = Image.FromFile(Application.StartupPath & "/export/btn_close_press.png")
 
     End Sub
 

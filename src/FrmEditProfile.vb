@@ -43,17 +43,17 @@ Public Class FrmEditProfile
     Private Sub 讀取圖形檔案()
         ' Image.FromFile throws if a file under export is missing. It also keeps each file locked
         ' while the image is alive.
-        btn_import_nor = Image.FromFile(Application.StartupPath & "\export\btn_import_nor.png")
-        btn_import_over = Image.FromFile(Application.StartupPath & "\export\btn_import_over.png")
-        btn_import_press = Image.FromFile(Application.StartupPath & "\export\btn_import_press.png")
+        btn_import_nor = Image.FromFile(Application.StartupPath & "/export/btn_import_nor.png")
+        btn_import_over = Image.FromFile(Application.StartupPath & "/export/btn_import_over.png")
+        btn_import_press = Image.FromFile(Application.StartupPath & "/export/btn_import_press.png")
 
-        imgBtn普通 = Image.FromFile(Application.StartupPath & "\export\btn_bg_nor.png")
-        imgBtn經過 = Image.FromFile(Application.StartupPath & "\export\btn_bg_over.png")
-        imgBtn按下 = Image.FromFile(Application.StartupPath & "\export\btn_bg_press.png")
+        imgBtn普通 = Image.FromFile(Application.StartupPath & "/export/btn_bg_nor.png")
+        imgBtn經過 = Image.FromFile(Application.StartupPath & "/export/btn_bg_over.png")
+        imgBtn按下 = Image.FromFile(Application.StartupPath & "/export/btn_bg_press.png")
 
-        btn_close_nor = Image.FromFile(Application.StartupPath & "\export\btn_close_nor.png")
-        btn_close_over = Image.FromFile(Application.StartupPath & "\export\btn_close_over.png")
-        btn_close_press = Image.FromFile(Application.StartupPath & "\export\btn_close_press.png")
+        btn_close_nor = Image.FromFile(Application.StartupPath & "/export/btn_close_nor.png")
+        btn_close_over = Image.FromFile(Application.StartupPath & "/export/btn_close_over.png")
+        btn_close_press = Image.FromFile(Application.StartupPath & "/export/btn_close_press.png")
     End Sub
 
     Private Sub btnExprot_Click(sender As Object, e As EventArgs)

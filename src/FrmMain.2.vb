@@ -110,115 +110,115 @@ Partial Public Class FrmMain
     ''' every listed file must exist under export.
     ''' </summary>
     Private Sub 讀取圖形檔案()
-        btn_info_nor = Image.FromFile(Application.StartupPath & "\export\btn_info_nor.png")
-        btn_info_over = Image.FromFile(Application.StartupPath & "\export\btn_info_over.png")
-        btn_info_press = Image.FromFile(Application.StartupPath & "\export\btn_info_press.png")
-        btn_mini_nor = Image.FromFile(Application.StartupPath & "\export\btn_mini_nor.png")
-        btn_mini_over = Image.FromFile(Application.StartupPath & "\export\btn_mini_over.png")
-        btn_mini_press = Image.FromFile(Application.StartupPath & "\export\btn_mini_press.png")
-        btn_close_nor = Image.FromFile(Application.StartupPath & "\export\btn_close_nor.png")
-        btn_close_over = Image.FromFile(Application.StartupPath & "\export\btn_close_over.png")
-        btn_close_press = Image.FromFile(Application.StartupPath & "\export\btn_close_press.png")
-        btn_export_nor = Image.FromFile(Application.StartupPath & "\export\btn_export_nor.png")
-        btn_export_over = Image.FromFile(Application.StartupPath & "\export\btn_export_over.png")
-        btn_export_press = Image.FromFile(Application.StartupPath & "\export\btn_export_press.png")
-        btn_edit_nor = Image.FromFile(Application.StartupPath & "\export\btn_edit_nor.png")
-        btn_edit_over = Image.FromFile(Application.StartupPath & "\export\btn_edit_over.png")
-        btn_edit_press = Image.FromFile(Application.StartupPath & "\export\btn_edit_press.png")
-        btn_delete_nor = Image.FromFile(Application.StartupPath & "\export\btn_export_nor .png")
-        btn_delete_over = Image.FromFile(Application.StartupPath & "\export\btn_export_over .png")
-        btn_delete_press = Image.FromFile(Application.StartupPath & "\export\btn_export_press .png")
-        btn_tab_focus = Image.FromFile(Application.StartupPath & "\export\btn_tab_focus.png")
-        btn_tab_nor = Image.FromFile(Application.StartupPath & "\export\btn_tab_nor.png")
-        btn_tab_over = Image.FromFile(Application.StartupPath & "\export\btn_tab_over.png")
-        btn_tab_press = Image.FromFile(Application.StartupPath & "\export\btn_tab_press.png")
-        combobox_list_bg = Image.FromFile(Application.StartupPath & "\export\combobox_list_bg.png")
-        combobox_list_bg1 = Image.FromFile(Application.StartupPath & "\export\combobox_list_bg1.png")
-        combobox_list_bg2 = Image.FromFile(Application.StartupPath & "\export\combobox_list_bg2.png")
-        combobox_list_bg3 = Image.FromFile(Application.StartupPath & "\export\combobox_list_bg3.png")
-        imgBtn普通 = Image.FromFile(Application.StartupPath & "\export\btn_bg_nor.png")
-        imgBtn經過 = Image.FromFile(Application.StartupPath & "\export\btn_bg_over.png")
-        imgBtn按下 = Image.FromFile(Application.StartupPath & "\export\btn_bg_press.png")
-        imgBtn禁用 = Image.FromFile(Application.StartupPath & "\export\btn_bg_dis.png")
+        btn_info_nor = Image.FromFile(Application.StartupPath & "/export/btn_info_nor.png")
+        btn_info_over = Image.FromFile(Application.StartupPath & "/export/btn_info_over.png")
+        btn_info_press = Image.FromFile(Application.StartupPath & "/export/btn_info_press.png")
+        btn_mini_nor = Image.FromFile(Application.StartupPath & "/export/btn_mini_nor.png")
+        btn_mini_over = Image.FromFile(Application.StartupPath & "/export/btn_mini_over.png")
+        btn_mini_press = Image.FromFile(Application.StartupPath & "/export/btn_mini_press.png")
+        btn_close_nor = Image.FromFile(Application.StartupPath & "/export/btn_close_nor.png")
+        btn_close_over = Image.FromFile(Application.StartupPath & "/export/btn_close_over.png")
+        btn_close_press = Image.FromFile(Application.StartupPath & "/export/btn_close_press.png")
+        btn_export_nor = Image.FromFile(Application.StartupPath & "/export/btn_export_nor.png")
+        btn_export_over = Image.FromFile(Application.StartupPath & "/export/btn_export_over.png")
+        btn_export_press = Image.FromFile(Application.StartupPath & "/export/btn_export_press.png")
+        btn_edit_nor = Image.FromFile(Application.StartupPath & "/export/btn_edit_nor.png")
+        btn_edit_over = Image.FromFile(Application.StartupPath & "/export/btn_edit_over.png")
+        btn_edit_press = Image.FromFile(Application.StartupPath & "/export/btn_edit_press.png")
+        btn_delete_nor = Image.FromFile(Application.StartupPath & "/export/btn_export_nor .png")
+        btn_delete_over = Image.FromFile(Application.StartupPath & "/export/btn_export_over .png")
+        btn_delete_press = Image.FromFile(Application.StartupPath & "/export/btn_export_press .png")
+        btn_tab_focus = Image.FromFile(Application.StartupPath & "/export/btn_tab_focus.png")
+        btn_tab_nor = Image.FromFile(Application.StartupPath & "/export/btn_tab_nor.png")
+        btn_tab_over = Image.FromFile(Application.StartupPath & "/export/btn_tab_over.png")
+        btn_tab_press = Image.FromFile(Application.StartupPath & "/export/btn_tab_press.png")
+        combobox_list_bg = Image.FromFile(Application.StartupPath & "/export/combobox_list_bg.png")
+        combobox_list_bg1 = Image.FromFile(Application.StartupPath & "/export/combobox_list_bg1.png")
+        combobox_list_bg2 = Image.FromFile(Application.StartupPath & "/export/combobox_list_bg2.png")
+        combobox_list_bg3 = Image.FromFile(Application.StartupPath & "/export/combobox_list_bg3.png")
+        imgBtn普通 = Image.FromFile(Application.StartupPath & "/export/btn_bg_nor.png")
+        imgBtn經過 = Image.FromFile(Application.StartupPath & "/export/btn_bg_over.png")
+        imgBtn按下 = Image.FromFile(Application.StartupPath & "/export/btn_bg_press.png")
+        imgBtn禁用 = Image.FromFile(Application.StartupPath & "/export/btn_bg_dis.png")
 
-        imgBtn錄製普通 = Image.FromFile(Application.StartupPath & "\export\btn_record_nor.png")
-        imgBtn錄製經過 = Image.FromFile(Application.StartupPath & "\export\btn_record_over.png")
-        imgBtn錄製按下 = Image.FromFile(Application.StartupPath & "\export\btn_record_press.png")
-        imgBtn錄製禁用 = Image.FromFile(Application.StartupPath & "\export\btn_record_dis.png")
+        imgBtn錄製普通 = Image.FromFile(Application.StartupPath & "/export/btn_record_nor.png")
+        imgBtn錄製經過 = Image.FromFile(Application.StartupPath & "/export/btn_record_over.png")
+        imgBtn錄製按下 = Image.FromFile(Application.StartupPath & "/export/btn_record_press.png")
+        imgBtn錄製禁用 = Image.FromFile(Application.StartupPath & "/export/btn_record_dis.png")
 
-        imgBtn錄製停止普通 = Image.FromFile(Application.StartupPath & "\export\btn_stop_nor.png")
-        imgBtn錄製停止經過 = Image.FromFile(Application.StartupPath & "\export\btn_stop_over.png")
-        imgBtn錄製停止按下 = Image.FromFile(Application.StartupPath & "\export\btn_stop_press.png")
+        imgBtn錄製停止普通 = Image.FromFile(Application.StartupPath & "/export/btn_stop_nor.png")
+        imgBtn錄製停止經過 = Image.FromFile(Application.StartupPath & "/export/btn_stop_over.png")
+        imgBtn錄製停止按下 = Image.FromFile(Application.StartupPath & "/export/btn_stop_press.png")
 
-        img巨集按鈕選定 = Image.FromFile(Application.StartupPath & "\export\btn_macro_focus.png")
-        img巨集按鈕普通 = Image.FromFile(Application.StartupPath & "\export\btn_macro_nor.png")
-        img巨集按鈕經過 = Image.FromFile(Application.StartupPath & "\export\btn_macro_over.png")
-        img巨集按鈕按下 = Image.FromFile(Application.StartupPath & "\export\btn_macro_press.png")
+        img巨集按鈕選定 = Image.FromFile(Application.StartupPath & "/export/btn_macro_focus.png")
+        img巨集按鈕普通 = Image.FromFile(Application.StartupPath & "/export/btn_macro_nor.png")
+        img巨集按鈕經過 = Image.FromFile(Application.StartupPath & "/export/btn_macro_over.png")
+        img巨集按鈕按下 = Image.FromFile(Application.StartupPath & "/export/btn_macro_press.png")
 
-        imgAddprofile普通 = Image.FromFile(Application.StartupPath & "\export\btn_addprofile_nor.png")
-        imgAddprofile經過 = Image.FromFile(Application.StartupPath & "\export\btn_addprofile_over.png")
-        imgAddprofile按下 = Image.FromFile(Application.StartupPath & "\export\btn_addprofile_press.png")
+        imgAddprofile普通 = Image.FromFile(Application.StartupPath & "/export/btn_addprofile_nor.png")
+        imgAddprofile經過 = Image.FromFile(Application.StartupPath & "/export/btn_addprofile_over.png")
+        imgAddprofile按下 = Image.FromFile(Application.StartupPath & "/export/btn_addprofile_press.png")
 
-        imgProfile選定 = Image.FromFile(Application.StartupPath & "\export\btn_profile_focus.png")
-        imgProfile普通 = Image.FromFile(Application.StartupPath & "\export\btn_profile_nor.png")
-        imgProfile經過 = Image.FromFile(Application.StartupPath & "\export\btn_profile_over.png")
-        imgProfile按下 = Image.FromFile(Application.StartupPath & "\export\btn_profile_press.png")
+        imgProfile選定 = Image.FromFile(Application.StartupPath & "/export/btn_profile_focus.png")
+        imgProfile普通 = Image.FromFile(Application.StartupPath & "/export/btn_profile_nor.png")
+        imgProfile經過 = Image.FromFile(Application.StartupPath & "/export/btn_profile_over.png")
+        imgProfile按下 = Image.FromFile(Application.StartupPath & "/export/btn_profile_press.png")
 
-        img_liberator_button = Image.FromFile(Application.StartupPath & "\export\img_liberator_button.png")
-        img_liberator_button1 = Image.FromFile(Application.StartupPath & "\export\img_liberator_button1.png")
-        img_liberator_light = Image.FromFile(Application.StartupPath & "\export\img_liberator_light.png")
-        img_liberator_light2 = Image.FromFile(Application.StartupPath & "\export\img_liberator_light2.png")
-        img_liberator_light3 = Image.FromFile(Application.StartupPath & "\export\img_liberator_light3.png")
-        img_liberator_light_color = Image.FromFile(Application.StartupPath & "\export\img_liberator_light_color.png")
-        img_liberator_light_empty = Image.FromFile(Application.StartupPath & "\export\img_liberator_light_empty.png")
+        img_liberator_button = Image.FromFile(Application.StartupPath & "/export/img_liberator_button.png")
+        img_liberator_button1 = Image.FromFile(Application.StartupPath & "/export/img_liberator_button1.png")
+        img_liberator_light = Image.FromFile(Application.StartupPath & "/export/img_liberator_light.png")
+        img_liberator_light2 = Image.FromFile(Application.StartupPath & "/export/img_liberator_light2.png")
+        img_liberator_light3 = Image.FromFile(Application.StartupPath & "/export/img_liberator_light3.png")
+        img_liberator_light_color = Image.FromFile(Application.StartupPath & "/export/img_liberator_light_color.png")
+        img_liberator_light_empty = Image.FromFile(Application.StartupPath & "/export/img_liberator_light_empty.png")
 
-        img_btn_lightmode_focus = Image.FromFile(Application.StartupPath & "\export\btn_lightmode_focus.png")
-        img_btn_lightmode_nor = Image.FromFile(Application.StartupPath & "\export\btn_lightmode_nor.png")
-        img_btn_lightmode_over = Image.FromFile(Application.StartupPath & "\export\btn_lightmode_over.png")
-        img_btn_lightmode_press = Image.FromFile(Application.StartupPath & "\export\btn_lightmode_press.png")
+        img_btn_lightmode_focus = Image.FromFile(Application.StartupPath & "/export/btn_lightmode_focus.png")
+        img_btn_lightmode_nor = Image.FromFile(Application.StartupPath & "/export/btn_lightmode_nor.png")
+        img_btn_lightmode_over = Image.FromFile(Application.StartupPath & "/export/btn_lightmode_over.png")
+        img_btn_lightmode_press = Image.FromFile(Application.StartupPath & "/export/btn_lightmode_press.png")
 
-        img_ic_monochrome = Image.FromFile(Application.StartupPath & "\export\ic_monochrome.png")
-        img_ic_colorfulbreathing = Image.FromFile(Application.StartupPath & "\export\ic_colorfulbreathing.png")
-        img_ic_colorfulstreamer = Image.FromFile(Application.StartupPath & "\export\ic_colorfulstreamer.png")
+        img_ic_monochrome = Image.FromFile(Application.StartupPath & "/export/ic_monochrome.png")
+        img_ic_colorfulbreathing = Image.FromFile(Application.StartupPath & "/export/ic_colorfulbreathing.png")
+        img_ic_colorfulstreamer = Image.FromFile(Application.StartupPath & "/export/ic_colorfulstreamer.png")
 
-        img_lightAdj = Image.FromFile(Application.StartupPath & "\export\lightAdj.png")
-        img_macro_list = Image.FromFile(Application.StartupPath & "\export\macro_list.png")
-        img_macro_word = Image.FromFile(Application.StartupPath & "\export\macro_word.png")
-        img_macro_bg = Image.FromFile(Application.StartupPath & "\export\macro_bg.png")
-        img_macro_bg1 = Image.FromFile(Application.StartupPath & "\export\macro_bg1.jpg")
+        img_lightAdj = Image.FromFile(Application.StartupPath & "/export/lightAdj.png")
+        img_macro_list = Image.FromFile(Application.StartupPath & "/export/macro_list.png")
+        img_macro_word = Image.FromFile(Application.StartupPath & "/export/macro_word.png")
+        img_macro_bg = Image.FromFile(Application.StartupPath & "/export/macro_bg.png")
+        img_macro_bg1 = Image.FromFile(Application.StartupPath & "/export/macro_bg1.jpg")
 
-        img_bg = Image.FromFile(Application.StartupPath & "\export\mbg.png")
-        img_color = Image.FromFile(Application.StartupPath & "\export\img_color.png")
+        img_bg = Image.FromFile(Application.StartupPath & "/export/mbg.png")
+        img_color = Image.FromFile(Application.StartupPath & "/export/img_color.png")
 
-        img_macro_focus = Image.FromFile(Application.StartupPath & "\export\macro_list_focus.jpg")
-        img_macro_over = Image.FromFile(Application.StartupPath & "\export\macro_list_over.jpg")
-        img_macro_even = Image.FromFile(Application.StartupPath & "\export\macro_list_even.jpg")
-        img_macro_name_dis = Image.FromFile(Application.StartupPath & "\export\macro_name_dis.png")
+        img_macro_focus = Image.FromFile(Application.StartupPath & "/export/macro_list_focus.jpg")
+        img_macro_over = Image.FromFile(Application.StartupPath & "/export/macro_list_over.jpg")
+        img_macro_even = Image.FromFile(Application.StartupPath & "/export/macro_list_even.jpg")
+        img_macro_name_dis = Image.FromFile(Application.StartupPath & "/export/macro_name_dis.png")
 
-        btn_liberator_up_focus = Image.FromFile(Application.StartupPath & "\export\btn_liberator_up_focus.png")
-        btn_liberator_up_nor = Image.FromFile(Application.StartupPath & "\export\btn_liberator_up_nor.png")
-        btn_liberator_up_over = Image.FromFile(Application.StartupPath & "\export\btn_liberator_up_over.png")
-        btn_liberator_up_press = Image.FromFile(Application.StartupPath & "\export\btn_liberator_up_press.png")
+        btn_liberator_up_focus = Image.FromFile(Application.StartupPath & "/export/btn_liberator_up_focus.png")
+        btn_liberator_up_nor = Image.FromFile(Application.StartupPath & "/export/btn_liberator_up_nor.png")
+        btn_liberator_up_over = Image.FromFile(Application.StartupPath & "/export/btn_liberator_up_over.png")
+        btn_liberator_up_press = Image.FromFile(Application.StartupPath & "/export/btn_liberator_up_press.png")
 
-        btn_lierator_left_focus = Image.FromFile(Application.StartupPath & "\export\btn_lierator_left_focus.png")
-        btn_lierator_left_nor = Image.FromFile(Application.StartupPath & "\export\btn_lierator_left_nor.png")
-        btn_lierator_left_over = Image.FromFile(Application.StartupPath & "\export\btn_lierator_left_over.png")
-        btn_lierator_left_press = Image.FromFile(Application.StartupPath & "\export\btn_lierator_left_press.png")
+        btn_lierator_left_focus = Image.FromFile(Application.StartupPath & "/export/btn_lierator_left_focus.png")
+        btn_lierator_left_nor = Image.FromFile(Application.StartupPath & "/export/btn_lierator_left_nor.png")
+        btn_lierator_left_over = Image.FromFile(Application.StartupPath & "/export/btn_lierator_left_over.png")
+        btn_lierator_left_press = Image.FromFile(Application.StartupPath & "/export/btn_lierator_left_press.png")
 
-        btn_lierator_right_focus = Image.FromFile(Application.StartupPath & "\export\btn_lierator_right_focus.png")
-        btn_lierator_right_nor = Image.FromFile(Application.StartupPath & "\export\btn_lierator_right_nor.png")
-        btn_lierator_right_over = Image.FromFile(Application.StartupPath & "\export\btn_lierator_right_over.png")
-        btn_lierator_right_press = Image.FromFile(Application.StartupPath & "\export\btn_lierator_right_press.png")
-        img_ic_delete = Image.FromFile(Application.StartupPath & "\export\ic_delete.png")
+        btn_lierator_right_focus = Image.FromFile(Application.StartupPath & "/export/btn_lierator_right_focus.png")
+        btn_lierator_right_nor = Image.FromFile(Application.StartupPath & "/export/btn_lierator_right_nor.png")
+        btn_lierator_right_over = Image.FromFile(Application.StartupPath & "/export/btn_lierator_right_over.png")
+        btn_lierator_right_press = Image.FromFile(Application.StartupPath & "/export/btn_lierator_right_press.png")
+        img_ic_delete = Image.FromFile(Application.StartupPath & "/export/ic_delete.png")
 
-        ic_connect = Image.FromFile(Application.StartupPath & "\export\ic_connect.png")
-        icon_error = Image.FromFile(Application.StartupPath & "\export\icon_error.png")
-        slider_thumb = Image.FromFile(Application.StartupPath & "\export\slider_thumb.png")
-        pop_up_apply = Image.FromFile(Application.StartupPath & "\export\pop_up_apply.png")
-        slider_thumb_dis = Image.FromFile(Application.StartupPath & "\export\slider_thumb_dis.png")
-        btn_fresh_nor = Image.FromFile(Application.StartupPath & "\export\btn_refresh_nor.png")
-        btn_fresh_over = Image.FromFile(Application.StartupPath & "\export\btn_refresh_over.png")
-        btn_fresh_press = Image.FromFile(Application.StartupPath & "\export\btn_refresh_pre.png")
+        ic_connect = Image.FromFile(Application.StartupPath & "/export/ic_connect.png")
+        icon_error = Image.FromFile(Application.StartupPath & "/export/icon_error.png")
+        slider_thumb = Image.FromFile(Application.StartupPath & "/export/slider_thumb.png")
+        pop_up_apply = Image.FromFile(Application.StartupPath & "/export/pop_up_apply.png")
+        slider_thumb_dis = Image.FromFile(Application.StartupPath & "/export/slider_thumb_dis.png")
+        btn_fresh_nor = Image.FromFile(Application.StartupPath & "/export/btn_refresh_nor.png")
+        btn_fresh_over = Image.FromFile(Application.StartupPath & "/export/btn_refresh_over.png")
+        btn_fresh_press = Image.FromFile(Application.StartupPath & "/export/btn_refresh_pre.png")
 
     End Sub
     Private Sub 初始化()
@@ -229,7 +229,7 @@ Partial Public Class FrmMain
         ' characters of its PnP device ID equal targetVID_PID.
         Dim deviceID As String = ""
         Dim targetVID_PID As String = "USB\VID_0DB0&PID_4C42"
-        Dim objWMIService = GetObject("winmgmts:")
+        Dim objWMIService = CreateObject("WbemScripting.SWbemLocator").ConnectServer()
         Dim objItems = objWMIService.instancesof("win32_serialport")
         For Each objItem In objItems
             deviceID = objItem.pnpdeviceid
@@ -261,13 +261,13 @@ Partial Public Class FrmMain
             Button上次繪製時間 = Now
             上次按下apply時間 = Now
 
-            bmpButtonBG = Image.FromFile(Application.StartupPath & "\export\img_liberator_light_color.png")
+            bmpButtonBG = Image.FromFile(Application.StartupPath & "/export/img_liberator_light_color.png")
             ' The back buffers take the size their controls have at this moment and are not
             ' resized afterwards.
             bmpButton = New Bitmap(Pic按鈕產品照片.Width, Pic按鈕產品照片.Height)
             Gbutton = Graphics.FromImage(bmpButton)
 
-            bmp調色盤圖片 = Image.FromFile(Application.StartupPath & "\export\pallete.jpg")
+            bmp調色盤圖片 = Image.FromFile(Application.StartupPath & "/export/pallete.jpg")
             bmp調色盤 = New Bitmap(pic調色盤.Width, pic調色盤.Height)
             G調色盤 = Graphics.FromImage(bmp調色盤)
             寫入紀錄檔("initialization :palette")
@@ -290,7 +290,7 @@ Partial Public Class FrmMain
 
             bmp巨集列表 = New Bitmap(PanelProfileList.Width, PanelProfileList.Height)
             G巨集列表 = Graphics.FromImage(bmp巨集列表)
-            img左邊面板 = Image.FromFile(Application.StartupPath & "\export\leftpanel.png")
+            img左邊面板 = Image.FromFile(Application.StartupPath & "/export/leftpanel.png")
 
             寫入紀錄檔("initialization :macro list")
 
@@ -422,7 +422,7 @@ Partial Public Class FrmMain
 
         Label7.Text = "Color (Logo)"
         ' The disabled palette image is reloaded from disk every time this runs.
-        bmp調色盤圖片 = Image.FromFile(Application.StartupPath & "\export\pallete_disable.jpg")
+        bmp調色盤圖片 = Image.FromFile(Application.StartupPath & "/export/pallete_disable.jpg")
 
 
         If 目前正在編輯位置 = my位置.Button1 Then
@@ -464,7 +464,7 @@ Partial Public Class FrmMain
                 Link_status.Image = ic_connect
                 Link_status.Location = New Point(825, 56)
                 Link_status_msg.Visible = False
-                Profile_combobox_drop.Image = Image.FromFile(Application.StartupPath & "\export\ic_dropdown.png")
+                Profile_combobox_drop.Image = Image.FromFile(Application.StartupPath & "/export/ic_dropdown.png")
                 Thread.Sleep(500)
             Else
                 ' Close is called even when an earlier Open failed, and a new SerialPort then
@@ -480,7 +480,7 @@ Partial Public Class FrmMain
                 Link_status.Image = ic_connect
                 Link_status.Location = New Point(825, 56)
                 Link_status_msg.Visible = False
-                Profile_combobox_drop.Image = Image.FromFile(Application.StartupPath & "\export\ic_dropdown.png")
+                Profile_combobox_drop.Image = Image.FromFile(Application.StartupPath & "/export/ic_dropdown.png")
 
 
             End If
@@ -495,7 +495,7 @@ Partial Public Class FrmMain
             Link_status_msg.BackColor = Color.FromArgb(28, 30, 35)
             Link_status_msg.ForeColor = Color.FromArgb(235, 44, 67)
             Link_status_msg.Text = "Please Connect LIBERATOR"
-            Profile_combobox_drop.Image = Image.FromFile(Application.StartupPath & "\export\ic_dropdown_disable.png")
+            Profile_combobox_drop.Image = Image.FromFile(Application.StartupPath & "/export/ic_dropdown_disable.png")
             PictureBox3.Size = New Size(380, 0)
 
             ' COMPort is re-read so the next attempt uses whatever com.txt now holds. txtCom is

@@ -433,7 +433,7 @@ Partial Public Class FrmMain
                 End If
             Else
                 ' Reached only when no file has the new name.
-                Rename(Application.StartupPath + "\userProfile\" + txtProfile名稱.Text + ".profile", Application.StartupPath + "\userProfile\" + reName + ".profile")
+                FileSystem.Rename(Application.StartupPath + "\userProfile\" + txtProfile名稱.Text + ".profile", Application.StartupPath + "\userProfile\" + reName + ".profile")
             End If
             讀取profile列表()
             繪製profile列表()

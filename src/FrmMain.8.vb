@@ -7,6 +7,31 @@ Partial Public Class FrmMain
     Inherits Form
 
 #Region "LED內容"
+    Private Sub 繪製light按鈕效果1(狀態 As my按鍵狀態)
+
+        Dim f As New Font("微軟正黑體", 12)
+        If 狀態 = my按鍵狀態.Focus Then
+            G1.DrawImage(img_btn_lightmode_focus, 0, 0, 300, 44)
+        ElseIf 狀態 = my按鍵狀態.Normal Then
+            G1.DrawImage(img_btn_lightmode_nor, 0, 0, 300, 44)
+        ElseIf 狀態 = my按鍵狀態.Hover Then
+            G1.DrawImage(img_btn_lightmode_over, 0, 0, 300, 44)
+        ElseIf 狀態 = my按鍵狀態.Press Then
+            G1.DrawImage(img_btn_lightmode_press, 0, 0, 300, 44)
+        End If
+
+        If 狀態 = my按鍵狀態.Focus Then
+            G1.DrawString("Monochrome light", f, New SolidBrush(Color.White), 91, 11)
+        Else
+            G1.DrawString("Monochrome light", f, New SolidBrush(Color.FromArgb(180, 168, 198)), 91, 11)
+        End If
+
+        G1.DrawImage(img_ic_monochrome, 36, 0, 44, 44)
+
+        btnLight1.Image = BMP1
+        btnLight1.Refresh()
+    End Sub
+
     ''' <summary>
     ''' Redraws the second light-mode button into BMP2 for the given state and puts it on btnLight2.
     ''' </summary>

@@ -638,7 +638,7 @@ Partial Public Class FrmMain
         ic_3P.Visible = False
         ic_4P.Visible = False
         Dim i As Integer
-        objSWbemServices = GetObject("winmgmts:")
+        objSWbemServices = CreateObject("WbemScripting.SWbemLocator").ConnectServer()
         For Each objItems In objSWbemServices.instancesof("win32_serialport")
             COMdeviceId = objItems.pnpdeviceid
             ' IDs of 21 characters or fewer are skipped. Every match overwrites com.txt, so the

@@ -32,6 +32,19 @@ Module Module1
     End Enum
 
     Public 目前正在編輯位置 As my位置 = my位置.Button1
+    Public Enum my按鈕
+        按鈕1 = 0
+        按鈕2 = 1
+        按鈕3 = 2
+    End Enum
+    ''' <summary>
+    ''' The button numbers that 繪製按鈕區域 takes.
+    ''' </summary>
+    Public Enum 按鈕種類
+        滑鼠左鍵 = 0
+        滑鼠右鍵 = 1
+        滑鼠中鍵 = 2
+    End Enum
     ''' <summary>
     ''' These lists are not created here. 清除原先設定, 寫入檔案 and 讀出檔案 index items 0 to 9 of each, so each
     ''' must first be created and filled with ten my巨集 values.
