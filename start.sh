@@ -7,7 +7,8 @@ dotnet build src/FensaNex.vbproj -v q -nologo
 out="$PWD/src/bin/Debug/net48"
 export PATH="$PWD/stubs:$PATH" MONO_IOMAP=all
 if [ -z "$DISPLAY" ]; then
-    Xvfb :99 -screen 0 1600x900x24 &
+    Xvfb :99 -screen 0 1600x900x24 >/dev/null 2>&1 &
+    trap "kill $!" EXIT
     export DISPLAY=:99
     sleep 1
 fi

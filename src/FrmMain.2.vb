@@ -454,6 +454,7 @@ Partial Public Class FrmMain
     Private Sub 嘗試連線()
 
         Try
+            Link_status.Visible = True
             If SP裝置 Is Nothing Then
 
                 ' SP裝置 is assigned before Open. If Open throws, the closed port object stays set

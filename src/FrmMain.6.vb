@@ -57,7 +57,7 @@ Partial Public Class FrmMain
                     'show後取消
                 Else
                     '新增成功，變更參考號碼等資訊，並且請profile列表顯示新增項目(位於最下面)
-                    目前滑鼠所在item = AL頁籤列表.Count
+                    目前滑鼠所在item = AL頁籤列表.Count - 1
                     目前選中的profile位置 = 目前滑鼠所在item
                     錄製已達上限 = 0
                     'Check一下，若添加後顯示高度有需要變更，則變更
@@ -266,6 +266,76 @@ Partial Public Class FrmMain
         Else
             btn按鍵Previous.Image = imgBtn禁用
             btn按鍵Previous.ForeColor = Color.FromArgb(203, 204, 206)
+        End If
+    End Sub
+
+    Private Sub btn按鍵Previous_MouseUp(sender As Object, e As MouseEventArgs) Handles btn按鍵Previous.MouseUp
+        If 開始錄製 = 1 Then
+            Exit Sub
+        End If
+        btn按鍵Previous.Image = imgBtn禁用
+    End Sub
+
+    Private Sub btn按鍵Clear_MouseDown(sender As Object, e As MouseEventArgs) Handles btn按鍵Clear.MouseDown
+        關閉下拉式選單()
+        If 開始錄製 = 1 Then
+            Exit Sub
+        End If
+        btn按鍵Clear.Image = imgBtn按下
+    End Sub
+
+    Private Sub btn按鍵Clear_MouseEnter(sender As Object, e As EventArgs) Handles btn按鍵Clear.MouseEnter
+        If 開始錄製 = 1 Then
+            Exit Sub
+        End If
+        btn按鍵Clear.Image = imgBtn經過
+    End Sub
+
+    Private Sub btn按鍵Clear_MouseLeave(sender As Object, e As EventArgs) Handles btn按鍵Clear.MouseLeave, btn按鍵Clear.MouseUp
+        If 開始錄製 = 1 Then
+            Exit Sub
+        End If
+        btn按鍵Clear.Image = imgBtn普通
+    End Sub
+
+    ''' <summary>
+    ''' Starts recording from slot 0, or stops it as the stop paths of InputDetect_KeyUp and
+    ''' InputDetect_MouseUp do. MouseUp then calls btnlock. Default, no profile and a reached limit
+    ''' (until another profile is chosen) start nothing.
+    ''' </summary>
+    Private Sub btn巨集錄製_Click(sender As Object, e As EventArgs) Handles btn巨集錄製.Click
+        If (String.Compare(txtProfile名稱.Text, "Default") = 0) Or txtProfile名稱.Text Is "" Then
+            Exit Sub
+        End If
+        上次按下時間1事件 = False
+        BB1 = 0
+        上次按下時間2事件 = False
+        BB2 = 0
+        上次按下時間3事件 = False
+        BB3 = 0
+        上次跳開時間事件 = False
+        AA = 0
+        CC = 0
+        If 開始錄製 = 0 Then
+            If 錄製已達上限 = 1 Then Exit Sub
+            開始錄製 = 1
+            InputDetect.Visible = True
+            InputDetect.Focus()
+            Timer3.Enabled = True
+        Else
+            InputDetect.Visible = False
+            TextBox1.Focus()
+            開始錄製 = 0
+            Timer3.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' While recording, the record area keeps the keyboard focus, so every key reaches it.
+    ''' </summary>
+    Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles Timer3.Tick
+        If 開始錄製 = 1 And InputDetect.Focused = False Then
+            InputDetect.Focus()
         End If
     End Sub
 

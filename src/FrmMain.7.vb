@@ -612,6 +612,17 @@ Partial Public Class FrmMain
         End If
     End Sub
 
+    Private Sub pic巨集輸入_MouseLeave(sender As Object, e As EventArgs) Handles pic巨集輸入.MouseLeave
+        滑鼠所在巨集項目 = -1
+        If 目前正在編輯位置 = my位置.Button1 Then
+            繪製巨集內容(profileButton1內容, 0)
+        ElseIf 目前正在編輯位置 = my位置.Button2 Then
+            繪製巨集內容(profileButton2內容, 0)
+        ElseIf 目前正在編輯位置 = my位置.Button3 Then
+            繪製巨集內容(profileButton3內容, 0)
+        End If
+    End Sub
+
     Private Sub PanelProfileList_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles PanelProfileList.MouseDoubleClick
         ' The check is on the loaded profile's name, not on the row clicked.
         If String.Compare(txtProfile名稱.Text, "Default") = 0 Then Exit Sub
@@ -672,6 +683,16 @@ Partial Public Class FrmMain
         Liberator4_profile.ForeColor = Color.FromArgb(180, 168, 198)
         combobox_list_hover.Location = New Point(856, 80)
         combobox_list_hover.Visible = True '如果滑鼠有進入
+    End Sub
+
+    ''' <summary>
+    ''' Rows 2 to 4 get the highlight that PictureBox3_MouseMove gives the same row.
+    ''' </summary>
+    Private Sub Liberator2_MouseMove(sender As Object, e As MouseEventArgs) Handles Liberator2.MouseMove, Liberator2_profile.MouseMove, Liberator3.MouseMove, Liberator3_profile.MouseMove, Liberator4.MouseMove, Liberator4_profile.MouseMove
+        Dim 行 As Integer = 2
+        If sender Is Liberator3 Or sender Is Liberator3_profile Then 行 = 3
+        If sender Is Liberator4 Or sender Is Liberator4_profile Then 行 = 4
+        PictureBox3_MouseMove(sender, New MouseEventArgs(e.Button, 0, 0, 行 * 35 - 17, 0))
     End Sub
 
 End Class

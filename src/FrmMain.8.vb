@@ -35,6 +35,89 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Redraws the second light-mode button into BMP2 for the given state and puts it on btnLight2.
     ''' </summary>
+    ''' <summary>
+    ''' Draws a light-mode button in 狀態, or focused when its effect is the one in use. On Default
+    ''' the buttons show no hover or press.
+    ''' </summary>
+    Private Sub 繪製light按鈕(button As Object, 狀態 As my按鍵狀態)
+        If String.Compare(txtProfile名稱.Text, "Default") = 0 Then 狀態 = my按鍵狀態.Normal
+        If button Is btnLight1 Then
+            If profileLED內容(3) = 1 Then 狀態 = my按鍵狀態.Focus
+            繪製light按鈕效果1(狀態)
+        ElseIf button Is btnLight2 Then
+            If profileLED內容(3) = 2 Then 狀態 = my按鍵狀態.Focus
+            繪製light按鈕效果2(狀態)
+        Else
+            If profileLED內容(3) = 3 Then 狀態 = my按鍵狀態.Focus
+            繪製light按鈕效果3(狀態)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Chooses the effect: 1 monochrome light, 2 monochrome breathing, 3 colorful streamer. Default
+    ''' cannot be changed, as on the palette.
+    ''' </summary>
+    Private Sub btnLight1_Click(sender As Object, e As EventArgs) Handles btnLight1.Click, btnLight2.Click, btnLight3.Click
+        If (String.Compare(txtProfile名稱.Text, "Default") = 0) Then
+            img_pop_up_text1.Text = "Default can't modify"
+            img_pop_up_text1.Visible = True
+            img_pop_up1.Visible = True
+
+            With Timer4
+                .Enabled = True
+                .Interval = 1500
+            End With
+            Exit Sub
+        End If
+        If sender Is btnLight1 Then
+            profileLED內容(3) = 1
+        ElseIf sender Is btnLight2 Then
+            profileLED內容(3) = 2
+        Else
+            profileLED內容(3) = 3
+        End If
+        更新調色盤頁面()
+    End Sub
+
+    Private Sub btnLight1_MouseDown(sender As Object, e As MouseEventArgs) Handles btnLight1.MouseDown, btnLight2.MouseDown, btnLight3.MouseDown
+        關閉下拉式選單()
+        繪製light按鈕(sender, my按鍵狀態.Press)
+    End Sub
+
+    Private Sub btnLight1_MouseEnter(sender As Object, e As EventArgs) Handles btnLight1.MouseEnter, btnLight2.MouseEnter, btnLight3.MouseEnter, btnLight1.MouseUp, btnLight2.MouseUp, btnLight3.MouseUp
+        繪製light按鈕(sender, my按鍵狀態.Hover)
+    End Sub
+
+    Private Sub btnLight1_MouseLeave(sender As Object, e As EventArgs) Handles btnLight1.MouseLeave, btnLight2.MouseLeave, btnLight3.MouseLeave
+        繪製light按鈕(sender, my按鍵狀態.Normal)
+    End Sub
+
+    ''' <summary>
+    ''' Default shows its notices and the disabled palette; any other profile hides them and picks
+    ''' from pallete.jpg.
+    ''' </summary>
+    Private Sub txtProfile名稱_TextChanged(sender As Object, e As EventArgs) Handles txtProfile名稱.TextChanged
+        Dim 是Default As Boolean = (String.Compare(txtProfile名稱.Text, "Default") = 0)
+        Macro_default.Visible = 是Default
+        MacroMask.Visible = 是Default
+        Macro_default_msg1.Visible = 是Default
+        Macro_default_msg2.Visible = 是Default
+        Macro_default_msg3.Visible = 是Default
+        Macro_default_msg4.Visible = 是Default
+        LightMask.Visible = 是Default
+        light_default.Visible = 是Default
+        Light_default_msg1.Visible = 是Default
+        Light_default_msg2.Visible = 是Default
+        Light_default_msg3.Visible = 是Default
+        Light_default_msg4.Visible = 是Default
+        Light_default_msg5.Visible = 是Default
+        If 是Default Then
+            bmp調色盤圖片 = Image.FromFile(Application.StartupPath & "/export/pallete_disable.jpg")
+        Else
+            bmp調色盤圖片 = Image.FromFile(Application.StartupPath & "/export/pallete.jpg")
+        End If
+    End Sub
+
     Private Sub 繪製light按鈕效果2(狀態 As my按鍵狀態)
 
         Dim f As New Font("微軟正黑體", 12)

@@ -1,0 +1,18 @@
+#!/bin/bash
+# Builds the program, its stand-ins and the tests, then runs the tests under Xvfb (see README).
+set -e -o pipefail
+cd "$(dirname "$0")"
+dotnet build tests/FensaNex.Tests.vbproj -nologo -v q
+out="$PWD/tests/bin/Debug/net48"
+export PATH="$PWD/stubs:$PATH" MONO_IOMAP=all
+if [ -z "$DISPLAY" ]; then
+    Xvfb :98 -screen 0 1600x900x24 >/dev/null 2>&1 &
+    trap "kill $!" EXIT
+    export DISPLAY=:98
+    sleep 1
+fi
+cd "$out"
+LD_PRELOAD="$out/libptyioctl.so $out/libuser32.DLL.so" mono FensaNex.Tests.exe -noColor | tee test.log
+# The closing line in the plain form: N passed, N failed.
+sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\), Not Run: \([0-9]*\).*/\1 \2 \3 \4 \5/p' test.log |
+    awk '{ print $1 - $2 - $3 - $4 - $5 " passed, " $2 + $3 " failed" }'

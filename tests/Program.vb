@@ -1,0 +1,172 @@
+Imports System.Reflection
+Imports System.Threading
+
+
+''' <summary>
+''' Starts the program once for all tests as its own Main does, the default FrmMain instance on a
+''' UI thread of its own, after the device stand-in has come up with three units.
+''' </summary>
+Public Class ProgramFixture
+    Implements IDisposable
+
+    Public Sub New()
+        For Each f As String In Directory.GetFiles(Folder & "userProfile")
+            File.Delete(f)
+        Next
+        For Each f As String In {"Profile_name.txt", "com.txt", "Hyperlink.txt"}
+            File.Delete(Folder & f)
+        Next
+        StartDevice(3)
+        StartProgram()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        StopDevice()
+    End Sub
+End Class
+
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramFixture)
+End Class
+
+''' <summary>
+''' Drives the running program as a user does: its controls' own events are raised on its UI
+''' thread, dialogs are answered, the device stand-in is started and stopped.
+''' </summary>
+Public Module Program
+    Public ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
+    Public Form As FrmMain
+    Public ReadOnly Errors As New List(Of Exception)
+    Private device As Process
+    Private ReadOnly deviceLines As New List(Of String)
+
+    Public Sub StartProgram()
+        Dim shown As New ManualResetEvent(False)
+        Dim ui As New Thread(Sub()
+                                 AddHandler Application.ThreadException, Sub(s, e) Errors.Add(e.Exception)
+                                 Form = Global.FensaNex.My.MyProject.Forms.FrmMain
+                                 AddHandler Form.Shown, Sub() shown.Set()
+                                 Application.Run(Form)
+                             End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        Assert.True(shown.WaitOne(60000), "the main window did not show")
+        Thread.Sleep(500)
+    End Sub
+
+    Public Sub Ui(ByVal action As Action)
+        Form.Invoke(action)
+    End Sub
+
+    Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
+        Return CType(Form.Invoke(f), T)
+    End Function
+
+    ''' <summary>Raises the event On&lt;name&gt; of a control, a timer or a form on the UI thread.</summary>
+    Public Sub Raise(ByVal target As Object, ByVal name As String, Optional ByVal e As EventArgs = Nothing, Optional ByVal wait As Boolean = True)
+        Dim method As MethodInfo = target.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Dim run As Action = Sub() method.Invoke(target, New Object() {If(e, EventArgs.Empty)})
+        If wait Then Form.Invoke(run) Else Form.BeginInvoke(run)
+    End Sub
+
+    Public Function Mouse(ByVal x As Integer, ByVal y As Integer, Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal delta As Integer = 0) As MouseEventArgs
+        Return New MouseEventArgs(button, 1, x, y, delta)
+    End Function
+
+    ''' <summary>A click as the control receives it: MouseDown, Click, MouseUp.</summary>
+    Public Sub Click(ByVal target As Control, Optional ByVal x As Integer = 5, Optional ByVal y As Integer = 5, Optional ByVal wait As Boolean = True)
+        Raise(target, "MouseDown", Mouse(x, y))
+        Raise(target, "Click", Mouse(x, y))
+        Raise(target, "MouseUp", Mouse(x, y), wait)
+    End Sub
+
+    Public Sub Key(ByVal target As Control, ByVal k As Keys, Optional ByVal wait As Boolean = True)
+        Raise(target, "KeyDown", New KeyEventArgs(k))
+        Raise(target, "KeyUp", New KeyEventArgs(k), wait)
+    End Sub
+
+    Public Function Field(ByVal name As String) As Object
+        Return Ui(Function() GetType(FrmMain).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Form))
+    End Function
+
+    Public Sub SetField(ByVal name As String, ByVal value As Object)
+        Ui(Sub() GetType(FrmMain).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Form, value))
+    End Sub
+
+    ''' <summary>Waits for an open form of type T (a dialog the program opened).</summary>
+    Public Function WaitFor(Of T As Form)() As T
+        For i As Integer = 1 To 100
+            Dim found As T = Ui(Function() Application.OpenForms.OfType(Of T)().FirstOrDefault())
+            If found IsNot Nothing Then Return found
+            Thread.Sleep(100)
+        Next
+        Throw New TimeoutException(GetType(T).Name & " did not open")
+    End Function
+
+    ''' <summary>Reads the message of the PopMsg, PopError or PopConnect that opened, and presses OK.</summary>
+    Public Function Answer(Of T As PopMsg)() As String
+        Dim dialog As T = WaitFor(Of T)()
+        Dim text As String = Ui(Function() dialog.txtMsg.Text)
+        Raise(dialog.btnOK, "MouseUp", Mouse(5, 5))
+        Return text
+    End Function
+
+    ''' <summary>Presses the button with this text on the open message box.</summary>
+    Public Sub AnswerMessageBox(ByVal button As String)
+        For i As Integer = 1 To 100
+            Dim found As Button = Ui(Function() Application.OpenForms.Cast(Of Form)().SelectMany(Function(f) f.Controls.OfType(Of Button)()).FirstOrDefault(Function(b) b.Text.Replace("&", "") = button))
+            If found IsNot Nothing Then
+                Ui(Sub() found.PerformClick())
+                Return
+            End If
+            Thread.Sleep(100)
+        Next
+        Throw New TimeoutException("no message box with " & button)
+    End Sub
+
+    ''' <summary>Waits for the UI thread to handle what is queued before this call.</summary>
+    Public Sub Settle(Optional ByVal ms As Integer = 100)
+        Thread.Sleep(ms)
+        Ui(Sub() Application.DoEvents())
+    End Sub
+
+    Public Function Until(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10) As Boolean
+        For i As Integer = 1 To seconds * 10
+            If condition() Then Return True
+            Thread.Sleep(100)
+        Next
+        Return False
+    End Function
+
+    Public Sub StartDevice(ByVal units As Integer)
+        StopDevice()
+        Dim info As New ProcessStartInfo("mono", "Stubs.exe " & units) With {
+            .WorkingDirectory = Folder, .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
+        device = New Process With {.StartInfo = info}
+        AddHandler device.OutputDataReceived, Sub(s, e)
+                                                  If e.Data IsNot Nothing Then SyncLock deviceLines : deviceLines.Add(e.Data) : End SyncLock
+                                              End Sub
+        device.Start()
+        device.BeginOutputReadLine()
+        Assert.True(Until(Function() File.Exists(Folder & "serialports.txt")), "the device stand-in did not start")
+    End Sub
+
+    Public Sub StopDevice()
+        If device Is Nothing Then Return
+        device.StandardInput.Close()
+        device.WaitForExit(10000)
+        device = Nothing
+    End Sub
+
+    ''' <summary>The lines the device stand-in printed since the last call.</summary>
+    Public Function DeviceSaid() As List(Of String)
+        Thread.Sleep(300)
+        SyncLock deviceLines
+            Dim lines As New List(Of String)(deviceLines)
+            deviceLines.Clear()
+            Return lines
+        End SyncLock
+    End Function
+End Module
