@@ -34,26 +34,33 @@ End Class
 ''' Drives the running program as a user does: its controls' own events are raised on its UI
 ''' thread, dialogs are answered, the device stand-in is started and stopped.
 ''' </summary>
-Public Module Program
+Friend Module Program
     Public ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
     Public Form As FrmMain
+    ''' <summary>What the window showed once started: the first listed profile and its first step.</summary>
+    Public FirstListed, FirstStepKey As String
+    Public UnitsShown As Boolean()
     Public ReadOnly Errors As New List(Of Exception)
     Private device As Process
     Private ReadOnly deviceLines As New List(Of String)
 
     Public Sub StartProgram()
         Dim shown As New ManualResetEvent(False)
-        Dim ui As New Thread(Sub()
+        Dim uiThread As New Thread(Sub()
                                  AddHandler Application.ThreadException, Sub(s, e) Errors.Add(e.Exception)
                                  Form = Global.FensaNex.My.MyProject.Forms.FrmMain
                                  AddHandler Form.Shown, Sub() shown.Set()
                                  Application.Run(Form)
                              End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.IsBackground = True
+        uiThread.Start()
         Assert.True(shown.WaitOne(60000), "the main window did not show")
         Thread.Sleep(500)
+        FirstListed = Ui(Function() CStr(AL頁籤列表(0)))
+        FirstStepKey = StepOf(profileButton1內容, 0).按鍵文字
+        Until(Function() Ui(Function() Not Form.Timer1.Enabled))
+        UnitsShown = Ui(Function() New Boolean() {Form.ic_1P.Visible, Form.ic_2P.Visible, Form.ic_3P.Visible, Form.ic_4P.Visible})
     End Sub
 
     Public Sub Ui(ByVal action As Action)
@@ -168,5 +175,62 @@ Public Module Program
             deviceLines.Clear()
             Return lines
         End SyncLock
+    End Function
+    ''' <summary>Clicks the profile's row in the list, scrolling it into view with the wheel.</summary>
+    Public Sub Choose(ByVal name As String)
+        Dim index As Integer = Ui(Function() AL頁籤列表.IndexOf(name))
+        Assert.True(index >= 0, name & " is not listed")
+        Dim top As Integer
+        Do
+            top = CType(Field("卷軸"), my卷軸).value - 1
+            If index < top Then
+                Raise(Form.PanelProfileList, "MouseWheel", Mouse(100, 100, MouseButtons.None, 120))
+            ElseIf index > top + 6 Then
+                Raise(Form.PanelProfileList, "MouseWheel", Mouse(100, 100, MouseButtons.None, -120))
+            Else
+                Exit Do
+            End If
+        Loop
+        Raise(Form.PanelProfileList, "MouseUp", Mouse(100, (index - top) * 74 + 20))
+        Assert.Equal(name, Ui(Function() Form.txtProfile名稱.Text))
+    End Sub
+
+    ''' <summary>Adds a blank profile through the Add Profile row and its dialog; it is then chosen.</summary>
+    Public Sub AddProfile(ByVal name As String)
+        File.Delete(Folder & "userProfile/" & name & ".profile")
+        Raise(Form.PanelProfileList, "MouseUp", Mouse(100, 550), wait:=False)
+        Dim dialog As FrmAddProfile = WaitFor(Of FrmAddProfile)()
+        Ui(Sub() dialog.txtProfile名稱.Text = name)
+        Raise(dialog.btnAdd, "MouseUp", Mouse(5, 5))
+        Assert.True(Until(Function() Ui(Function() Form.txtProfile名稱.Text) = name))
+    End Sub
+
+    ''' <summary>Presses refresh and waits until Timer1 has read the device's answers.</summary>
+    Public Sub Refresh()
+        Raise(Form.btn_fresh, "MouseUp", Mouse(5, 5))
+        Assert.True(Until(Function() Ui(Function() Not Form.Timer1.Enabled)))
+    End Sub
+
+    ''' <summary>Lets Timer1 read the device's answers until no sent frame waits for one.</summary>
+    Public Function Drain() As Integer
+        For i As Integer = 1 To 80
+            If Ui(Function() AL待處理指令.Count) = 0 Then Exit For
+            Raise(Form.Timer1, "Tick")
+        Next
+        Return Ui(Function() AL待處理指令.Count)
+    End Function
+
+    ''' <summary>Apply refuses a second press within 3 seconds; this waits that out.</summary>
+    Public Sub AfterApplyPause()
+        Dim wait As Double = 3.2 - Now.Subtract(CDate(Field("上次按下apply時間"))).TotalSeconds
+        If wait > 0 Then Thread.Sleep(CInt(wait * 1000))
+    End Sub
+
+    Public Function ProfileLines(ByVal name As String) As String()
+        Return File.ReadAllLines(Folder & "userProfile/" & name & ".profile")
+    End Function
+
+    Public Function StepOf(ByVal button As ArrayList, ByVal i As Integer) As my巨集
+        Return Ui(Function() CType(button(i), my巨集))
     End Function
 End Module

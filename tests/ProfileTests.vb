@@ -1,0 +1,206 @@
+Imports System.Threading
+
+''' <summary>Profiles: the file format, the list, Add, Edit, rename, export and delete.</summary>
+<Collection("Program")>
+Public Class ProfileTests
+
+    <Fact>
+    Public Sub ProfileFile_RoundTripKeepsNamesStepsAndLedRow()
+        Dim path As String = Folder & "userProfile/RoundTrip.profile"
+        Ui(Sub()
+               清除原先設定()
+               profile巨集名稱(0) = "Fire"
+               profile巨集名稱(2) = "Jump"
+               Dim s As my巨集 = CType(profileButton3內容(4), my巨集)
+               s.步驟 = "2" : s.按鍵代碼 = my按鍵定義.KEYBOARD_A_AND_A : s.duration = "200" : s.repeat = "3" : s.delay = "40"
+               profileButton3內容(4) = s
+               For i As Integer = 0 To 6
+                   profileLED內容(i) = 10 + i
+               Next
+               寫入檔案(path)
+               清除原先設定()
+               讀出檔案(path)
+           End Sub)
+        Assert.Equal({"Fire", "", "Jump"}, Ui(Function() profile巨集名稱.Take(3).ToArray()))
+        Dim loaded As my巨集 = StepOf(profileButton3內容, 4)
+        Assert.Equal({"2", "A", "200", "3", "40"}, {loaded.步驟, loaded.按鍵文字, loaded.duration, loaded.repeat, loaded.delay})
+        Assert.True(loaded.是否使用)
+        Assert.False(StepOf(profileButton1內容, 0).是否使用)
+        Assert.Equal({10, 11, 12, 13, 14, 15, 16}, Ui(Function() profileLED內容.Take(7).ToArray()))
+        Assert.Equal(31, File.ReadAllLines(path).Length)
+    End Sub
+
+    <Fact>
+    Public Sub ProfileFile_ShortFileShowsReadErrorAndKeepsRowsReadBefore()
+        Dim path As String = Folder & "userProfile/Short.profile"
+        Dim rows As New List(Of String)
+        For i As Integer = 1 To 10
+            rows.Add("button1_macro=One," & i & ",1,4,100,1,0")
+        Next
+        rows.Add("button2_macro=Two,1,1,5,100,1,0")
+        File.WriteAllLines(path, rows)
+        Ui(Sub() 清除原先設定())
+        Ui(Sub() Form.BeginInvoke(Sub() 讀出檔案(path)))
+        Assert.Equal("read error", Answer(Of PopMsg)())
+        Assert.Equal("A", StepOf(profileButton1內容, 9).按鍵文字)
+        Assert.Equal("B", StepOf(profileButton2內容, 0).按鍵文字)
+        Assert.Equal("Two", Ui(Function() profile巨集名稱(1)))
+        Assert.False(StepOf(profileButton2內容, 1).是否使用)
+        File.Delete(path)
+    End Sub
+
+    <Fact>
+    Public Sub ProfileList_DefaultFirstThenOldestFirst()
+        Dim now As Date = Date.Now
+        For Each p In {New With {.Name = "Order_b", .Age = 3}, New With {.Name = "Order_a", .Age = 2}, New With {.Name = "Order_c", .Age = 1}}
+            Dim path As String = Folder & "userProfile/" & p.Name & ".profile"
+            File.Copy(Folder & "userProfile/Default.profile", path, True)
+            File.SetLastWriteTime(path, now.AddDays(-p.Age))
+        Next
+        File.SetLastWriteTime(Folder & "userProfile/Default.profile", now)
+        Refresh()
+        Dim list As List(Of String) = Ui(Function() AL頁籤列表.Cast(Of String)().ToList())
+        Assert.Equal("Default", list(0))
+        Assert.True(list.IndexOf("Order_b") < list.IndexOf("Order_a") And list.IndexOf("Order_a") < list.IndexOf("Order_c"), String.Join(",", list))
+    End Sub
+
+    <Fact>
+    Public Sub ChooseAndScroll_LoadsTheRowAndScrollsPastSeven()
+        For i As Integer = 1 To 8
+            If Not File.Exists(Folder & "userProfile/Scroll" & i & ".profile") Then AddProfile("Scroll" & i)
+        Next
+        Choose("Default")
+        Assert.Equal("MOUSE_LEFT", StepOf(profileButton1內容, 0).按鍵文字)
+        Choose("Scroll8")
+        Assert.True(CType(Field("卷軸"), my卷軸).value > 1)
+        Assert.Equal("  Left      / Macro1", Ui(Function() Form.btn巨集1.Text))
+        ' Dragging the thumb back to the top shows the first rows again.
+        Raise(Form.PanelProfileList, "MouseDown", Mouse(240, 400))
+        Raise(Form.PanelProfileList, "MouseMove", Mouse(240, 0))
+        Raise(Form.PanelProfileList, "MouseUp", Mouse(240, 0))
+        Assert.Equal(1, CType(Field("卷軸"), my卷軸).value)
+    End Sub
+
+    <Fact>
+    Public Sub Add_ProposesFreeNamesAndWritesTemplate()
+        For Each f As String In Directory.GetFiles(Folder & "userProfile", "New_profile*")
+            File.Delete(f)
+        Next
+        Raise(Form.PanelProfileList, "MouseUp", Mouse(100, 550), wait:=False)
+        Dim first As FrmAddProfile = WaitFor(Of FrmAddProfile)()
+        Assert.Equal("New_profile", Ui(Function() first.txtProfile名稱.Text))
+        Raise(first.btnAdd, "MouseUp", Mouse(5, 5))
+        Assert.True(Until(Function() Ui(Function() Form.txtProfile名稱.Text) = "New_profile"))
+        Assert.Equal("button1_macro=Macro1,1,,,,,", ProfileLines("New_profile")(0))
+
+        ' The second proposal is New_profile(2); Default chosen as its template.
+        Raise(Form.PanelProfileList, "MouseUp", Mouse(100, 550), wait:=False)
+        Dim second As FrmAddProfile = WaitFor(Of FrmAddProfile)()
+        Assert.Equal("New_profile(2)", Ui(Function() second.txtProfile名稱.Text))
+        Raise(second.btnTemplate, "MouseUp", Mouse(5, 5))
+        Dim rows As Label() = {second.Label5, second.Label6, second.Label7, second.Label8}
+        Dim row As Integer = Array.FindIndex(rows, Function(l) Ui(Function() l.Text) = "Default")
+        Assert.True(row >= 0)
+        Raise(second.PictureBox1, "MouseMove", Mouse(100, 45 + row * 30))
+        Raise(second.pop_combobox_list_hover, "MouseUp", Mouse(5, 5))
+        Assert.Equal("Default", Ui(Function() second.txt檔名.Text))
+        Raise(second.btnAdd, "MouseUp", Mouse(5, 5))
+        Assert.True(Until(Function() Ui(Function() Form.txtProfile名稱.Text) = "New_profile(2)"))
+        Assert.Equal("button2_macro=Mouse Right,1,1,233,0,1,0", ProfileLines("New_profile(2)")(10))
+        Assert.Equal("New_profile(2)", Ui(Function() AL頁籤列表(AL頁籤列表.Count - 1)))
+    End Sub
+
+    <Fact>
+    Public Sub Add_UnderExistingNameAnsweredNoKeepsTheFile()
+        AddProfile("Keep")
+        Dim before As String() = ProfileLines("Keep")
+        Raise(Form.PanelProfileList, "MouseUp", Mouse(100, 550), wait:=False)
+        Dim dialog As FrmAddProfile = WaitFor(Of FrmAddProfile)()
+        Ui(Sub() dialog.txtProfile名稱.Text = "Keep")
+        Ui(Sub() dialog.txt檔名.Text = "Default")
+        Raise(dialog.btnAdd, "MouseUp", Mouse(5, 5), wait:=False)
+        AnswerMessageBox("No")
+        Assert.Equal(before, ProfileLines("Keep"))
+        Raise(dialog.btnCancel, "MouseUp", Mouse(5, 5))
+    End Sub
+
+    <Fact>
+    Public Sub Edit_RenamesOrRebuildsAndUpdatesProfileName()
+        AddProfile("Before")
+        File.Delete(Folder & "userProfile/After.profile")
+        Raise(Form.btnEdit, "MouseUp", Mouse(5, 5), wait:=False)
+        Dim edit As FrmEditProfile = WaitFor(Of FrmEditProfile)()
+        Assert.Equal("Before", Ui(Function() edit.txtProfile名稱.Text))
+        Ui(Sub() edit.txtProfile名稱.Text = "After")
+        Raise(edit.btnSave, "MouseUp", Mouse(5, 5))
+        Assert.True(Until(Function() Ui(Function() Form.txtProfile名稱.Text) = "After"))
+        Assert.False(File.Exists(Folder & "userProfile/Before.profile"))
+        Assert.True(File.Exists(Folder & "userProfile/After.profile"))
+        Assert.Contains("After", File.ReadAllLines(Folder & "Profile_name.txt"))
+
+        ' Rebuilt from the Default template under the same name.
+        Raise(Form.btnEdit, "MouseUp", Mouse(5, 5), wait:=False)
+        edit = WaitFor(Of FrmEditProfile)()
+        Ui(Sub() edit.txt檔名.Text = "Default")
+        Ui(Sub() 讀出檔案(Folder & "userProfile/Default.profile"))
+        Raise(edit.btnSave, "MouseUp", Mouse(5, 5), wait:=False)
+        AnswerMessageBox("Yes")
+        Assert.True(Until(Function() Ui(Function() Application.OpenForms.OfType(Of FrmEditProfile)().Count() = 0)))
+        Assert.Equal("button1_macro=Mouse Left,1,1,232,0,1,0", ProfileLines("After")(0))
+    End Sub
+
+    <Fact>
+    Public Sub Rename_EnterRenamesEscapeCancelsDefaultAndSpaceRefused()
+        AddProfile("Old_name")
+        File.Delete(Folder & "userProfile/New_name.profile")
+        Dim row As Integer = Ui(Function() AL頁籤列表.IndexOf("Old_name")) - (CType(Field("卷軸"), my卷軸).value - 1)
+        Raise(Form.PanelProfileList, "MouseDoubleClick", Mouse(100, row * 74 + 20))
+        Assert.True(Ui(Function() Form.Profile_rename.Visible))
+        For Each refused As String In {"Default", " Spaced", ""}
+            Ui(Sub() Form.Profile_rename.Text = refused)
+            Raise(Form.Profile_rename, "PreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Enter))
+            Assert.Equal("Old_name", Ui(Function() Form.txtProfile名稱.Text))
+        Next
+        Raise(Form.Profile_rename, "PreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Escape))
+        Assert.False(Ui(Function() Form.Profile_rename.Visible))
+
+        Raise(Form.PanelProfileList, "MouseDoubleClick", Mouse(100, row * 74 + 20))
+        Ui(Sub() Form.Profile_rename.Text = "New_name")
+        Raise(Form.Profile_rename, "PreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Enter))
+        Assert.Equal("New_name", Ui(Function() Form.txtProfile名稱.Text))
+        Assert.False(File.Exists(Folder & "userProfile/Old_name.profile"))
+        Assert.True(File.Exists(Folder & "userProfile/New_name.profile"))
+        Assert.Contains("New_name", Ui(Function() AL頁籤列表.Cast(Of String)().ToList()))
+    End Sub
+
+    <Fact>
+    Public Sub Delete_RemovesFileOrKeepsItOnCancel()
+        AddProfile("Doomed")
+        Raise(Form.btnDelete, "MouseUp", Mouse(5, 5), wait:=False)
+        Dim cancelled As FrmDeleteProfile = WaitFor(Of FrmDeleteProfile)()
+        Raise(cancelled.btnCancel, "MouseUp", Mouse(5, 5))
+        Settle()
+        Assert.True(File.Exists(Folder & "userProfile/Doomed.profile"))
+        Dim count As Integer = Ui(Function() AL頁籤列表.Count)
+
+        Raise(Form.btnDelete, "MouseUp", Mouse(5, 5), wait:=False)
+        Dim dialog As FrmDeleteProfile = WaitFor(Of FrmDeleteProfile)()
+        Raise(dialog.btnDelete, "MouseUp", Mouse(5, 5))
+        Assert.True(Until(Function() Ui(Function() Form.txtProfile名稱.Text) = ""))
+        Assert.False(File.Exists(Folder & "userProfile/Doomed.profile"))
+        Assert.Equal(count - 1, Ui(Function() AL頁籤列表.Count))
+    End Sub
+
+    <Fact>
+    Public Sub Delete_ProfileUsedByAUnitAsksWithFrmDeleteProfile1()
+        AddProfile("InUse")
+        AfterApplyPause()
+        Click(Form.btn按鍵Apply)
+        Drain()
+        Raise(Form.btnDelete, "MouseUp", Mouse(5, 5), wait:=False)
+        Dim dialog As FrmDeleteProfile1 = WaitFor(Of FrmDeleteProfile1)()
+        Raise(dialog.btnX, "MouseUp", Mouse(5, 5))
+        Settle()
+        Assert.True(File.Exists(Folder & "userProfile/InUse.profile"))
+    End Sub
+End Class
