@@ -149,6 +149,7 @@ Friend Module Program
 
     Public Sub StartDevice(ByVal units As Integer)
         StopDevice()
+        SyncLock deviceLines : deviceLines.Clear() : End SyncLock
         Dim info As New ProcessStartInfo("mono", "Stubs.exe " & units) With {
             .WorkingDirectory = Folder, .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
         device = New Process With {.StartInfo = info}
@@ -211,13 +212,15 @@ Friend Module Program
         Assert.True(Until(Function() Ui(Function() Not Form.Timer1.Enabled)))
     End Sub
 
-    ''' <summary>Lets Timer1 read the device's answers until no sent frame waits for one.</summary>
+    ''' <summary>Lets Timer1 read the device's answers; returns how many sent button or light frames
+    ''' still wait for one (unanswered connection tests aside).</summary>
     Public Function Drain() As Integer
+        Dim waiting As Func(Of Integer) = Function() Ui(Function() AL待處理指令.Cast(Of my收發資料)().Count(Function(p) (p.data(2) And &HF) <> 0))
         For i As Integer = 1 To 80
-            If Ui(Function() AL待處理指令.Count) = 0 Then Exit For
+            If waiting() = 0 Then Exit For
             Raise(Form.Timer1, "Tick")
         Next
-        Return Ui(Function() AL待處理指令.Count)
+        Return waiting()
     End Function
 
     ''' <summary>Apply refuses a second press within 3 seconds; this waits that out.</summary>
@@ -233,4 +236,17 @@ Friend Module Program
     Public Function StepOf(ByVal button As ArrayList, ByVal i As Integer) As my巨集
         Return Ui(Function() CType(button(i), my巨集))
     End Function
+    ''' <summary>Chooses unit n in the unit drop-down; its row must name a profile.</summary>
+    Public Sub ChooseUnit(ByVal n As Integer)
+        Raise(Form.Profile_combobox, "MouseUp", Mouse(5, 5))
+        Raise(Form.PictureBox3, "MouseMove", Mouse(100, n * 35 - 17))
+        Raise(Form.Liberator1, "MouseUp", Mouse(5, 5))
+        Assert.Equal(n, 目前第幾台設備)
+    End Sub
+
+    ''' <summary>Names the profile of each unit in Profile_name.txt, as Apply does, and refreshes.</summary>
+    Public Sub UnitProfiles(ByVal ParamArray names() As String)
+        File.WriteAllLines(Folder & "Profile_name.txt", names)
+        Refresh()
+    End Sub
 End Module
