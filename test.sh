@@ -2,15 +2,12 @@
 # Builds the program, its stand-ins and the tests, then runs the tests under Xvfb (see README).
 set -e -o pipefail
 cd "$(dirname "$0")"
+if [ -z "$DISPLAY" ]; then
+    exec xvfb-run -a -s "-screen 0 1600x900x24" "$0" "$@"
+fi
 dotnet build tests/FensaNex.Tests.vbproj -nologo -v q
 out="$PWD/tests/bin/Debug/net48"
 export PATH="$PWD/stubs:$PATH" MONO_IOMAP=all
-if [ -z "$DISPLAY" ]; then
-    Xvfb :98 -screen 0 1600x900x24 >/dev/null 2>&1 &
-    trap "kill $!" EXIT
-    export DISPLAY=:98
-    sleep 1
-fi
 cd "$out"
 LD_PRELOAD="$out/libptyioctl.so $out/libuser32.DLL.so" mono FensaNex.Tests.exe -noColor | tee test.log
 # The closing line in the plain form: N passed, N failed.

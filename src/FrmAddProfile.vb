@@ -95,7 +95,7 @@ Public Class FrmAddProfile
     ''' The dialog closes on release. The Click handler does nothing.
     ''' </summary>
     Private Sub btnX_MouseUp(sender As Object, e As MouseEventArgs) Handles btnX.MouseUp
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
@@ -115,7 +115,7 @@ Public Class FrmAddProfile
 
     Private Sub btnCancel_MouseUp(sender As Object, e As MouseEventArgs) Handles btnCancel.MouseUp
         '取消按鈕
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub btn瀏覽檔案_Click(sender As Object, e As EventArgs) Handles btn瀏覽檔案.Click
@@ -186,7 +186,7 @@ Public Class FrmAddProfile
         Else
             寫入檔案(profilePath)
         End If
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 

@@ -56,7 +56,7 @@ Public Class FrmDeleteProfile
 
     Private Sub btnX_MouseUp(sender As Object, e As MouseEventArgs) Handles btnX.MouseUp
         ' Closing runs on mouse release, not Click, so the pressed image is never reset.
-        MyBase.Dispose()
+        MyBase.Close()
     End Sub
 
 
@@ -80,7 +80,7 @@ Public Class FrmDeleteProfile
     End Sub
 
     Private Sub btnCancel_MouseUp(sender As Object, e As MouseEventArgs) Handles btnCancel.MouseUp
-        MyBase.Dispose()
+        MyBase.Close()
     End Sub
 
 
@@ -116,7 +116,7 @@ Public Class FrmDeleteProfile
         End Try
 
         ' The form closes whether the delete succeeded or failed.
-        MyBase.Dispose()
+        MyBase.Close()
 
     End Sub
 #End Region

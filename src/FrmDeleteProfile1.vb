@@ -45,7 +45,7 @@ Public Class FrmDeleteProfile1
     End Sub
 
     Private Sub btnX_MouseUp(sender As Object, e As MouseEventArgs) Handles btnX.MouseUp
-        Me.Dispose()
+        Me.Close()
     End Sub
 
 
@@ -63,7 +63,7 @@ Public Class FrmDeleteProfile1
     End Sub
 
     Private Sub btnCancel_MouseUp(sender As Object, e As MouseEventArgs) Handles btnCancel.MouseUp
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub btnDelete_MouseDown(sender As Object, e As MouseEventArgs) Handles btnDelete.MouseDown
@@ -87,7 +87,7 @@ Public Class FrmDeleteProfile1
             寫入紀錄檔("刪除:" & ex.Message)
         End Try
         ' This runs even when the delete failed, so the dialog always closes.
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 End Class

@@ -78,7 +78,7 @@ Public Class FrmEditProfile
 
     Private Sub btnX_MouseUp(sender As Object, e As MouseEventArgs) Handles btnX.MouseUp
         ' Closing happens on MouseUp, not Click, and nothing is saved.
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     'Cancel取消按鈕
@@ -99,7 +99,7 @@ Public Class FrmEditProfile
 
     Private Sub btnCancel_MouseUp(sender As Object, e As MouseEventArgs) Handles btnCancel.MouseUp
         ' Cancel discards the dialog without touching any profile file.
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     '瀏覽檔案
@@ -184,7 +184,7 @@ Public Class FrmEditProfile
         sw.WriteLine(profile名稱(2))
         sw.WriteLine(profile名稱(3))
         sw.Close()
-        Me.Dispose()
+        Me.Close()
     End Sub
     Private Sub PictureBox1_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseMove
         pop_combobox_list_hover.Visible = True

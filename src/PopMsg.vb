@@ -13,6 +13,6 @@ Public Class PopMsg
     End Sub
 
     Private Sub btnOK_MouseUp(sender As Object, e As MouseEventArgs) Handles btnOK.MouseUp
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class

@@ -5,6 +5,7 @@
  * so the start command loads it with LD_PRELOAD. */
 #include <pthread.h>
 #include <stdlib.h>
+#include <unistd.h>
 #include <X11/Xlib.h>
 #include <X11/Xproto.h>
 #include <X11/keysym.h>
@@ -78,6 +79,10 @@ short GetAsyncKeyState(int vKey)
     if (!query_display)
         return 0;
     code = XKeysymToKeycode(query_display, sym);
+    /* The program asks while handling a key event, which the recording thread may not have
+     * seen yet: wait a moment for it before answering that the key is up. */
+    for (int i = 0; i < 30 && !key_down[code] && !went_down[code]; i++)
+        usleep(1000);
     state = key_down[code] ? (short)0x8000 : (went_down[code] ? 1 : 0);
     went_down[code] = 0;
     return state;

@@ -1,4 +1,3 @@
-Imports System.Threading
 
 ''' <summary>Profiles: the file format, the list, Add, Edit, rename, export and delete.</summary>
 <Collection("Program")>

@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports System.Threading
-
 
 ''' <summary>
 ''' Starts the program once for all tests as its own Main does, the default FrmMain instance on a
@@ -22,6 +19,7 @@ Public Class ProgramFixture
 
     Public Sub Dispose() Implements IDisposable.Dispose
         StopDevice()
+        Ui(Sub() Application.ExitThread())
     End Sub
 End Class
 
@@ -248,5 +246,52 @@ Friend Module Program
     Public Sub UnitProfiles(ByVal ParamArray names() As String)
         File.WriteAllLines(Folder & "Profile_name.txt", names)
         Refresh()
+    End Sub
+    ''' <summary>Runs xdotool with these arguments, for what only the real keyboard and mouse give.</summary>
+    Public Sub XDo(ByVal arguments As String)
+        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False})
+        p.WaitForExit()
+    End Sub
+
+    ''' <summary>Moves the real pointer over point (x, y) of the control.</summary>
+    Public Sub PointAt(ByVal target As Control, ByVal x As Integer, ByVal y As Integer)
+        Dim p As Point = Ui(Function() target.PointToScreen(New Point(x, y)))
+        XDo("mousemove " & p.X & " " & p.Y)
+        Thread.Sleep(100)
+    End Sub
+
+    ''' <summary>A real click, which also gives the window the keyboard.</summary>
+    Public Sub RealClick(ByVal target As Control, ByVal x As Integer, ByVal y As Integer)
+        PointAt(target, x, y)
+        XDo("mousedown 1 sleep 0.1 mouseup 1")
+        Settle(300)
+    End Sub
+
+    ''' <summary>Opens the cell of the macro table at row 0 and column x, as a click there does.</summary>
+    Public Sub OpenCell(ByVal x As Integer, Optional ByVal row As Integer = 0)
+        Raise(Form.pic巨集輸入, "MouseMove", Mouse(x, row * 27 + 5, MouseButtons.None))
+        Raise(Form.pic巨集輸入, "MouseUp", Mouse(x, row * 27 + 5))
+    End Sub
+    <DllImport("libX11")> Private Function XOpenDisplay(ByVal name As IntPtr) As IntPtr
+    End Function
+    <DllImport("libX11")> Private Function XKeysymToKeycode(ByVal display As IntPtr, ByVal keysym As Integer) As Byte
+    End Function
+    <DllImport("libX11")> Private Function XFlush(ByVal display As IntPtr) As Integer
+    End Function
+    <DllImport("libXtst")> Private Function XTestFakeKeyEvent(ByVal display As IntPtr, ByVal keycode As Integer, ByVal press As Boolean, ByVal delay As Integer) As Integer
+    End Function
+
+    ''' <summary>
+    ''' Presses one key of the real keyboard for a moment. xdotool presses Control_L along with
+    ''' Control_R, so this goes to the X server's test extension itself.
+    ''' </summary>
+    Public Sub PressKey(ByVal keysym As Integer, ByVal milliseconds As Integer)
+        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        Dim code As Byte = XKeysymToKeycode(display, keysym)
+        XTestFakeKeyEvent(display, code, True, 0)
+        XFlush(display)
+        Thread.Sleep(milliseconds)
+        XTestFakeKeyEvent(display, code, False, 0)
+        XFlush(display)
     End Sub
 End Module
