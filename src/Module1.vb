@@ -857,6 +857,12 @@ Module Module1
                 Loop
             End If
             If (讀取參數 = 0 Or 讀取參數 = 2) Then
+                ' With 讀取參數 2 the thirty macro rows before the LED row are passed over.
+                If 讀取參數 = 2 Then
+                    For i = 1 To 30
+                        sr.ReadLine()
+                    Next
+                End If
                 Str = sr.ReadLine
                 ' Only the text after the first '=' is used, so the key name in front of it is not
                 ' compared.

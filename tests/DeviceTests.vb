@@ -116,4 +116,23 @@ Public Class DeviceTests
         Refresh()
         ChooseUnit(1)
     End Sub
+    <Fact>
+    Public Sub UnitRows_TwoToFourHighlightAndAClickLoadsThatUnitsProfile()
+        AddProfile("RowThree")
+        UnitProfiles("Default", "Default", "RowThree")
+        Choose("Default")
+        Raise(Form.Profile_combobox, "MouseUp", Mouse(5, 5))
+        Dim highlight As Color = Color.FromArgb(101, 25, 247)
+        For Each row In {New With {.Control = CType(Form.Liberator2, Control), .Y = 115}, New With {.Control = CType(Form.Liberator3_profile, Control), .Y = 150}, New With {.Control = CType(Form.Liberator4, Control), .Y = 185}}
+            Raise(row.Control, "MouseMove", Mouse(5, 5, MouseButtons.None))
+            Assert.Equal(highlight.ToArgb(), Ui(Function() row.Control.BackColor.ToArgb()))
+            Assert.Equal(row.Y, Ui(Function() Form.combobox_list_hover.Top))
+        Next
+        Assert.NotEqual(highlight.ToArgb(), Ui(Function() Form.Liberator1.BackColor.ToArgb()))
+        Raise(Form.Liberator3, "MouseMove", Mouse(5, 5, MouseButtons.None))
+        Raise(Form.Liberator3, "MouseUp", Mouse(5, 5))
+        Assert.Equal("RowThree", Ui(Function() Form.txtProfile名稱.Text))
+        Assert.Equal(3, 目前第幾台設備)
+        ChooseUnit(1)
+    End Sub
 End Class

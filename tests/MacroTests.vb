@@ -1,4 +1,3 @@
-
 ''' <summary>The three buttons' macros: choosing, the table, recording, Clear and Previous.</summary>
 <Collection("Program")>
 Public Class MacroTests

@@ -1,4 +1,3 @@
-
 ''' <summary>Profiles: the file format, the list, Add, Edit, rename, export and delete.</summary>
 <Collection("Program")>
 Public Class ProfileTests
@@ -188,6 +187,33 @@ Public Class ProfileTests
         Assert.True(Until(Function() Ui(Function() Form.txtProfile名稱.Text) = ""))
         Assert.False(File.Exists(Folder & "userProfile/Doomed.profile"))
         Assert.Equal(count - 1, Ui(Function() AL頁籤列表.Count))
+        AfterApplyPause()
+        Raise(Form.btn按鍵Apply, "Click", wait:=False)
+        Assert.Equal("Please select a profile", Answer(Of PopConnect)())
+    End Sub
+
+    <Fact>
+    Public Sub Export_WritesTheProfileWhichAddImportsBack()
+        AddProfile("Exported")
+        Ui(Sub() Form.txt巨集名稱.Text = "Exp")
+        Dim path As String = Folder & "exported.profile"
+        File.Delete(path)
+        Raise(Form.btnExport, "MouseUp", Mouse(5, 5), wait:=False)
+        AnswerFileDialog(path, "Save")
+        AnswerMessageBox("OK")
+        Assert.True(Until(Function() File.Exists(path)))
+        Assert.StartsWith("button1_macro=Exp,1,", File.ReadAllLines(path)(0))
+
+        File.Delete(Folder & "userProfile/Imported.profile")
+        Raise(Form.PanelProfileList, "MouseUp", Mouse(100, 550), wait:=False)
+        Dim add As FrmAddProfile = WaitFor(Of FrmAddProfile)()
+        Ui(Sub() add.txtProfile名稱.Text = "Imported")
+        Raise(add.btn瀏覽檔案, "MouseUp", Mouse(5, 5), wait:=False)
+        AnswerFileDialog(path, "Open")
+        Assert.True(Until(Function() Ui(Function() add.txt檔名.Text) = path))
+        Raise(add.btnAdd, "MouseUp", Mouse(5, 5))
+        Assert.True(Until(Function() Ui(Function() Form.txtProfile名稱.Text) = "Imported"))
+        Assert.StartsWith("button1_macro=Exp,1,", ProfileLines("Imported")(0))
     End Sub
 
     <Fact>

@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' Starts the program once for all tests as its own Main does, the default FrmMain instance on a
 ''' UI thread of its own, after the device stand-in has come up with three units.
@@ -19,7 +18,8 @@ Public Class ProgramFixture
 
     Public Sub Dispose() Implements IDisposable.Dispose
         StopDevice()
-        Ui(Sub() Application.ExitThread())
+        ' As btnX does: disposing the main window also disposes the dialogs it owns.
+        Form.BeginInvoke(Sub() Form.Dispose())
     End Sub
 End Class
 
@@ -293,5 +293,15 @@ Friend Module Program
         Thread.Sleep(milliseconds)
         XTestFakeKeyEvent(display, code, False, 0)
         XFlush(display)
+    End Sub
+    ''' <summary>Types the path into the open file dialog and presses its button (Save or Open).</summary>
+    Public Sub AnswerFileDialog(ByVal path As String, ByVal button As String)
+        Dim dialog As Form = Nothing
+        Until(Function()
+                  dialog = Ui(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm"))
+                  Return dialog IsNot Nothing
+              End Function)
+        Ui(Sub() dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path)
+        Form.BeginInvoke(Sub() dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = button).PerformClick())
     End Sub
 End Module
