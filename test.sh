@@ -9,7 +9,7 @@ dotnet build tests/FensaNex.Tests.vbproj -nologo -v q
 out="$PWD/tests/bin/Debug/net48"
 export PATH="$PWD/stubs:$PATH" MONO_IOMAP=all
 cd "$out"
-LD_PRELOAD="$out/libptyioctl.so $out/libuser32.DLL.so" mono FensaNex.Tests.exe -noColor | tee test.log
+LD_PRELOAD="$out/libptyioctl.so $out/libuser32.DLL.so" timeout 1800 mono FensaNex.Tests.exe -noColor | tee test.log
 # The closing line in the plain form: N passed, N failed.
 sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\), Not Run: \([0-9]*\).*/\1 \2 \3 \4 \5/p' test.log |
     awk '{ print $1 - $2 - $3 - $4 - $5 " passed, " $2 + $3 " failed" }'

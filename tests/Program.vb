@@ -18,8 +18,13 @@ Public Class ProgramFixture
 
     Public Sub Dispose() Implements IDisposable.Dispose
         StopDevice()
-        ' As btnX does: disposing the main window also disposes the dialogs it owns.
-        Form.BeginInvoke(Sub() Form.Dispose())
+        ' Any dialog a failed test left open is closed first.
+        Ui(Sub()
+               For Each open As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot Form).ToList()
+                   open.Close()
+               Next
+               Application.ExitThread()
+           End Sub)
     End Sub
 End Class
 
@@ -103,8 +108,11 @@ Friend Module Program
     ''' <summary>Waits for an open form of type T (a dialog the program opened).</summary>
     Public Function WaitFor(Of T As Form)() As T
         For i As Integer = 1 To 100
-            Dim found As T = Ui(Function() Application.OpenForms.OfType(Of T)().FirstOrDefault())
-            If found IsNot Nothing Then Return found
+            Dim found As T = Ui(Function() Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible))
+            If found IsNot Nothing Then
+                Settle(200)
+                Return found
+            End If
             Thread.Sleep(100)
         Next
         Throw New TimeoutException(GetType(T).Name & " did not open")
@@ -197,11 +205,15 @@ Friend Module Program
     ''' <summary>Adds a blank profile through the Add Profile row and its dialog; it is then chosen.</summary>
     Public Sub AddProfile(ByVal name As String)
         File.Delete(Folder & "userProfile/" & name & ".profile")
+        ' The list puts the newest file last, and file times here count whole seconds.
+        Dim newest As Date = Directory.GetFiles(Folder & "userProfile").Max(Function(f) File.GetLastWriteTime(f))
+        Dim wait As Double = 1100 - Now.Subtract(newest).TotalMilliseconds
+        If wait > 0 Then Thread.Sleep(CInt(wait))
         Raise(Form.PanelProfileList, "MouseUp", Mouse(100, 550), wait:=False)
         Dim dialog As FrmAddProfile = WaitFor(Of FrmAddProfile)()
         Ui(Sub() dialog.txtProfile名稱.Text = name)
         Raise(dialog.btnAdd, "MouseUp", Mouse(5, 5))
-        Assert.True(Until(Function() Ui(Function() Form.txtProfile名稱.Text) = name))
+        Assert.True(Until(Function() Ui(Function() Form.txtProfile名稱.Text) = name), Ui(Function() Form.txtProfile名稱.Text & " of " & String.Join(",", AL頁籤列表.ToArray())))
     End Sub
 
     ''' <summary>Presses refresh and waits until Timer1 has read the device's answers.</summary>

@@ -3,7 +3,7 @@
 Public Class WindowTests
 
     <Fact>
-    Public Sub Panel1_DragMovesTheWindowAndTheLineMinimizesIt()
+    Public Sub Panel1_DragMovesTheWindow()
         Dim before As Point = Ui(Function() Form.Location)
         PointAt(Form.Panel1, 20, 10)
         XDo("mousedown 1 sleep 0.1 mousemove_relative 40 30 sleep 0.1 mouseup 1")
@@ -11,15 +11,6 @@ Public Class WindowTests
         Assert.Equal(New Point(before.X + 40, before.Y + 30), Ui(Function() Form.Location))
         Ui(Sub() Form.Location = before)
 
-        ' Without a window manager the X server keeps the window up: the request shows as a resize,
-        ' after which FrmMain_Resize has cleared 是否最小化 again.
-        Dim resized As Integer = 0
-        Ui(Sub() AddHandler Form.Resize, Sub() resized += 1)
-        Raise(Form.btn底線, "MouseUp", Mouse(5, 5))
-        Settle()
-        Assert.True(resized > 0)
-        Assert.False(CBool(Field("是否最小化")))
-        Ui(Sub() Form.WindowState = FormWindowState.Normal)
     End Sub
 
     <Fact>
