@@ -4,7 +4,7 @@
 set -e
 cd "$(dirname "$0")"
 if [ -z "$DISPLAY" ]; then
-    exec xvfb-run -a -s "-screen 0 1600x900x24" "$0" "$@"
+    exec xvfb-run -a -s "-screen 0 1600x900x24" bash "$PWD/$(basename "$0")" "$@"
 fi
 dotnet build src/FensaNex.vbproj -v q -nologo
 out="$PWD/src/bin/Debug/net48"

@@ -3,7 +3,7 @@
 set -e -o pipefail
 cd "$(dirname "$0")"
 if [ -z "$DISPLAY" ]; then
-    exec xvfb-run -a -s "-screen 0 1600x900x24" "$0" "$@"
+    exec xvfb-run -a -s "-screen 0 1600x900x24" bash "$PWD/$(basename "$0")" "$@"
 fi
 dotnet build tests/FensaNex.Tests.vbproj -nologo -v q
 out="$PWD/tests/bin/Debug/net48"
