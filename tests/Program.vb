@@ -213,7 +213,9 @@ Friend Module Program
         Dim dialog As FrmAddProfile = WaitFor(Of FrmAddProfile)()
         Ui(Sub() dialog.txtProfile名稱.Text = name)
         Raise(dialog.btnAdd, "MouseUp", Mouse(5, 5))
-        Assert.True(Until(Function() Ui(Function() Form.txtProfile名稱.Text) = name), Ui(Function() Form.txtProfile名稱.Text & " of " & String.Join(",", AL頁籤列表.ToArray())))
+        Assert.True(Until(Function() File.Exists(Folder & "userProfile/" & name & ".profile") And Ui(Function() Application.OpenForms.Count) = 1))
+        ' Add selects the newest file; within one second of another the list may put it elsewhere.
+        If Ui(Function() Form.txtProfile名稱.Text) <> name Then Choose(name)
     End Sub
 
     ''' <summary>Presses refresh and waits until Timer1 has read the device's answers.</summary>
