@@ -97,7 +97,13 @@ Public Class ProfileTests
         Assert.Equal("New_profile(2)", Ui(Function() second.txtProfile名稱.Text))
         Raise(second.btnTemplate, "MouseUp", Mouse(5, 5))
         Dim rows As Label() = {second.Label5, second.Label6, second.Label7, second.Label8}
-        Dim row As Integer = Array.FindIndex(rows, Function(l) Ui(Function() l.Text) = "Default")
+        ' The template list keeps the folder's own order; the wheel scrolls it until Default shows.
+        Dim row As Integer = -1
+        For notch As Integer = 0 To 20
+            row = Array.FindIndex(rows, Function(l) Ui(Function() l.Text) = "Default")
+            If row >= 0 Then Exit For
+            Raise(second.PictureBox1, "MouseWheel", Mouse(100, 45, MouseButtons.None, -120))
+        Next
         Assert.True(row >= 0)
         Raise(second.PictureBox1, "MouseMove", Mouse(100, 45 + row * 30))
         Raise(second.pop_combobox_list_hover, "MouseUp", Mouse(5, 5))
