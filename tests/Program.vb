@@ -205,16 +205,12 @@ Friend Module Program
     ''' <summary>Adds a blank profile through the Add Profile row and its dialog; it is then chosen.</summary>
     Public Sub AddProfile(ByVal name As String)
         File.Delete(Folder & "userProfile/" & name & ".profile")
-        ' The list puts the newest file last, and file times here count whole seconds.
-        Dim newest As Date = Directory.GetFiles(Folder & "userProfile").Max(Function(f) File.GetLastWriteTime(f))
-        Dim wait As Double = 1100 - Now.Subtract(newest).TotalMilliseconds
-        If wait > 0 Then Thread.Sleep(CInt(wait))
         Raise(Form.PanelProfileList, "MouseUp", Mouse(100, 550), wait:=False)
         Dim dialog As FrmAddProfile = WaitFor(Of FrmAddProfile)()
         Ui(Sub() dialog.txtProfile名稱.Text = name)
         Raise(dialog.btnAdd, "MouseUp", Mouse(5, 5))
         Assert.True(Until(Function() File.Exists(Folder & "userProfile/" & name & ".profile") And Ui(Function() Application.OpenForms.Count) = 1))
-        ' Add selects the newest file; within one second of another the list may put it elsewhere.
+        ' Add selects the newest file; a file of the same time may stand after it in the list.
         If Ui(Function() Form.txtProfile名稱.Text) <> name Then Choose(name)
     End Sub
 
