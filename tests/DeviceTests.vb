@@ -1,6 +1,7 @@
 ''' <summary>The serial port and the device stand-in: units, Apply, Save, unit choice, refresh, retries.</summary>
 <Collection("Program")>
 Public Class DeviceTests
+    Inherits ProgramTest
 
     <Fact>
     Public Sub Refresh_FindsThePortAgainAndCountsOneOrThreeUnits()

@@ -1,6 +1,7 @@
 ''' <summary>The light page: effects, colour, brightness and speed, saved and sent; the Default notices.</summary>
 <Collection("Program")>
 Public Class LightTests
+    Inherits ProgramTest
 
     Private Function Led() As Integer()
         Return Ui(Function() profileLED內容.Take(7).ToArray())

@@ -1,6 +1,7 @@
 ''' <summary>The three buttons' macros: choosing, the table, recording, Clear and Previous.</summary>
 <Collection("Program")>
 Public Class MacroTests
+    Inherits ProgramTest
 
     Private Sub OwnProfile(ByVal name As String)
         AddProfile(name)

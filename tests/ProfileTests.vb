@@ -1,6 +1,7 @@
 ''' <summary>Profiles: the file format, the list, Add, Edit, rename, export and delete.</summary>
 <Collection("Program")>
 Public Class ProfileTests
+    Inherits ProgramTest
 
     <Fact>
     Public Sub ProfileFile_RoundTripKeepsNamesStepsAndLedRow()

@@ -28,6 +28,14 @@ Public Class ProgramFixture
     End Sub
 End Class
 
+''' <summary>A test of the running program; it begins once the handler that the test before it
+''' raised without waiting has ended.</summary>
+Public MustInherit Class ProgramTest
+    Protected Sub New()
+        Finished()
+    End Sub
+End Class
+
 <CollectionDefinition("Program")>
 Public Class ProgramCollection
     Implements ICollectionFixture(Of ProgramFixture)
@@ -75,10 +83,19 @@ Friend Module Program
     End Function
 
     ''' <summary>Raises the event On&lt;name&gt; of a control, a timer or a form on the UI thread.</summary>
+    ''' <summary>What tells when the handler last raised without wait has returned.</summary>
+    Public Opened As IAsyncResult
+
+    ''' <summary>Under Mono a handler whose dialog was answered must end before the next event is
+    ''' raised: a dialog opened meanwhile inside its modal loop keeps that loop from ending.</summary>
+    Public Function Finished() As Boolean
+        Return Opened Is Nothing OrElse Opened.AsyncWaitHandle.WaitOne(10000)
+    End Function
+
     Public Sub Raise(ByVal target As Object, ByVal name As String, Optional ByVal e As EventArgs = Nothing, Optional ByVal wait As Boolean = True)
         Dim method As MethodInfo = target.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
         Dim run As Action = Sub() method.Invoke(target, New Object() {If(e, EventArgs.Empty)})
-        If wait Then Form.Invoke(run) Else Form.BeginInvoke(run)
+        If wait Then Form.Invoke(run) Else Opened = Form.BeginInvoke(run)
     End Sub
 
     Public Function Mouse(ByVal x As Integer, ByVal y As Integer, Optional ByVal button As MouseButtons = MouseButtons.Left, Optional ByVal delta As Integer = 0) As MouseEventArgs
@@ -123,6 +140,7 @@ Friend Module Program
         Dim dialog As T = WaitFor(Of T)()
         Dim text As String = Ui(Function() dialog.txtMsg.Text)
         Raise(dialog.btnOK, "MouseUp", Mouse(5, 5))
+        Finished()
         Return text
     End Function
 
@@ -132,6 +150,7 @@ Friend Module Program
             Dim found As Button = Ui(Function() Application.OpenForms.Cast(Of Form)().SelectMany(Function(f) f.Controls.OfType(Of Button)()).FirstOrDefault(Function(b) b.Text.Replace("&", "") = button))
             If found IsNot Nothing Then
                 Ui(Sub() found.PerformClick())
+                Finished()
                 Return
             End If
             Thread.Sleep(100)
@@ -209,7 +228,7 @@ Friend Module Program
         Dim dialog As FrmAddProfile = WaitFor(Of FrmAddProfile)()
         Ui(Sub() dialog.txtProfile名稱.Text = name)
         Raise(dialog.btnAdd, "MouseUp", Mouse(5, 5))
-        Assert.True(Until(Function() File.Exists(Folder & "userProfile/" & name & ".profile") And Ui(Function() Application.OpenForms.Count) = 1))
+        Assert.True(Finished() And File.Exists(Folder & "userProfile/" & name & ".profile"))
         ' Add selects the newest file; a file of the same time may stand after it in the list.
         If Ui(Function() Form.txtProfile名稱.Text) <> name Then Choose(name)
     End Sub

@@ -1,6 +1,7 @@
 ''' <summary>The window: moving, minimizing, help and closing.</summary>
 <Collection("Program")>
 Public Class WindowTests
+    Inherits ProgramTest
 
     <Fact>
     Public Sub Panel1_DragMovesTheWindow()
