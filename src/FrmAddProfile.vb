@@ -529,11 +529,4 @@ Public Class FrmAddProfile
         Return False
     End Function
 
-    ''' <summary>
-    ''' A dialog is disposed once its modal loop has ended: Mono keeps the owner window disabled when
-    ''' a dialog is disposed inside that loop, and fails when it finalizes one left undisposed.
-    ''' </summary>
-    Private Sub FrmAddProfile_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        If Modal Then BeginInvoke(New MethodInvoker(AddressOf Dispose))
-    End Sub
 End Class

@@ -122,11 +122,4 @@ Public Class FrmDeleteProfile
 #End Region
 #End Region
 
-    ''' <summary>
-    ''' A dialog is disposed once its modal loop has ended: Mono keeps the owner window disabled when
-    ''' a dialog is disposed inside that loop, and fails when it finalizes one left undisposed.
-    ''' </summary>
-    Private Sub FrmDeleteProfile_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        If Modal Then BeginInvoke(New MethodInvoker(AddressOf Dispose))
-    End Sub
 End Class

@@ -90,11 +90,4 @@ Public Class FrmDeleteProfile1
         Me.Close()
 
     End Sub
-    ''' <summary>
-    ''' A dialog is disposed once its modal loop has ended: Mono keeps the owner window disabled when
-    ''' a dialog is disposed inside that loop, and fails when it finalizes one left undisposed.
-    ''' </summary>
-    Private Sub FrmDeleteProfile1_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        If Modal Then BeginInvoke(New MethodInvoker(AddressOf Dispose))
-    End Sub
 End Class

@@ -495,11 +495,4 @@ Public Class FrmEditProfile
         滑鼠所在項目上次繪製時間 = Now
         Return False
     End Function
-    ''' <summary>
-    ''' A dialog is disposed once its modal loop has ended: Mono keeps the owner window disabled when
-    ''' a dialog is disposed inside that loop, and fails when it finalizes one left undisposed.
-    ''' </summary>
-    Private Sub FrmEditProfile_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        If Modal Then BeginInvoke(New MethodInvoker(AddressOf Dispose))
-    End Sub
 End Class

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class PopMsg
-    Inherits System.Windows.Forms.Form
+    Inherits ModalForm
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()

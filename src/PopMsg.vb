@@ -15,11 +15,4 @@ Public Class PopMsg
     Private Sub btnOK_MouseUp(sender As Object, e As MouseEventArgs) Handles btnOK.MouseUp
         Me.Close()
     End Sub
-    ''' <summary>
-    ''' A dialog is disposed once its modal loop has ended: Mono keeps the owner window disabled when
-    ''' a dialog is disposed inside that loop, and fails when it finalizes one left undisposed.
-    ''' </summary>
-    Private Sub PopMsg_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        If Modal Then BeginInvoke(New MethodInvoker(AddressOf Dispose))
-    End Sub
 End Class

@@ -82,7 +82,6 @@ Friend Module Program
         Return CType(Form.Invoke(f), T)
     End Function
 
-    ''' <summary>Raises the event On&lt;name&gt; of a control, a timer or a form on the UI thread.</summary>
     ''' <summary>What tells when the handler last raised without wait has returned.</summary>
     Public Opened As IAsyncResult
 
@@ -92,6 +91,7 @@ Friend Module Program
         Return Opened Is Nothing OrElse Opened.AsyncWaitHandle.WaitOne(10000)
     End Function
 
+    ''' <summary>Raises the event On&lt;name&gt; of a control, a timer or a form on the UI thread.</summary>
     Public Sub Raise(ByVal target As Object, ByVal name As String, Optional ByVal e As EventArgs = Nothing, Optional ByVal wait As Boolean = True)
         Dim method As MethodInfo = target.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
         Dim run As Action = Sub() method.Invoke(target, New Object() {If(e, EventArgs.Empty)})

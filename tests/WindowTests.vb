@@ -11,7 +11,6 @@ Public Class WindowTests
         Settle(300)
         Assert.Equal(New Point(before.X + 40, before.Y + 30), Ui(Function() Form.Location))
         Ui(Sub() Form.Location = before)
-
     End Sub
 
     <Fact>
