@@ -103,6 +103,10 @@ Partial Public Class FrmMain
         寫入紀錄檔("Start the system")
 
         顯示預設profile()
+        Application.AddMessageFilter(Me)
+        ' Mono gives a text box its own Undo/Cut/Copy/Paste menu, which ShortcutsEnabled off does not
+        ' keep away as under Windows; the right button is a key of the table.
+        txt輸入框.ContextMenu = Nothing
     End Sub
 
     ''' <summary>

@@ -1,6 +1,7 @@
 Imports System.Drawing.Drawing2D
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
+    Implements IMessageFilter
 
     '視窗相關
 
@@ -11,6 +12,17 @@ Partial Public Class FrmMain
     '錄製中
 
 #Region "profile列表"
+    ''' <summary>
+    ''' Under Mono the wheel goes to the focused control, or to none, and not to the control under
+    ''' the pointer as under Windows: a wheel over the list is handed to its handler here, unless a
+    ''' dialog is open.
+    ''' </summary>
+    Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        If m.Msg <> &H20A OrElse Not Enabled OrElse Not PanelProfileList.RectangleToScreen(PanelProfileList.ClientRectangle).Contains(Cursor.Position) Then Return False
+        PanelProfileList_MouseWheel(PanelProfileList, New MouseEventArgs(MouseButtons.None, 0, 0, 0, BitConverter.ToInt16(BitConverter.GetBytes(m.WParam.ToInt64()), 2)))
+        Return True
+    End Function
+
     Private Sub PanelProfileList_MouseWheel(sender As Object, e As MouseEventArgs) Handles PanelProfileList.MouseWheel
         If e.Delta > 0 Then
             卷軸.value -= 1

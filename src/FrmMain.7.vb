@@ -638,7 +638,7 @@ Partial Public Class FrmMain
             End If
             ' The editor is placed 18 pixels below the top of the clicked row: row 2 gives 2 * 74
             ' + 18 = 166.
-            Profile_rename.Location = New Point(PanelProfileList.Left + 40, e.Y \ 74 * 74 + 18)
+            Profile_rename.Location = New Point(PanelProfileList.Left + 40, (e.Y \ 74) * 74 + 18)
             Profile_rename.Visible = True
             Profile_rename.Focus()
             讀取profile列表()

@@ -33,9 +33,6 @@ Partial Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' Redraws the second light-mode button into BMP2 for the given state and puts it on btnLight2.
-    ''' </summary>
-    ''' <summary>
     ''' Draws a light-mode button in 狀態, or focused when its effect is the one in use. On Default
     ''' the buttons show no hover or press.
     ''' </summary>
@@ -118,6 +115,9 @@ Partial Public Class FrmMain
         End If
     End Sub
 
+    ''' <summary>
+    ''' Redraws the second light-mode button into BMP2 for the given state and puts it on btnLight2.
+    ''' </summary>
     Private Sub 繪製light按鈕效果2(狀態 As my按鍵狀態)
 
         Dim f As New Font("微軟正黑體", 12)

@@ -5,17 +5,15 @@ Public Class DeviceTests
 
     <Fact>
     Public Sub Refresh_FindsThePortAgainAndCountsOneOrThreeUnits()
-        StartDevice(1)
         File.Delete(Folder & "com.txt")
-        Refresh()
+        Replug(1)
         Assert.Equal("COM7", File.ReadAllText(Folder & "com.txt"))
         Assert.Equal({True, False, False, False}, Ui(Function() New Boolean() {Form.ic_1P.Visible, Form.ic_2P.Visible, Form.ic_3P.Visible, Form.ic_4P.Visible}))
         Raise(Form.Profile_combobox, "MouseUp", Mouse(5, 5))
         Assert.Equal({True, False}, Ui(Function() New Boolean() {Form.Liberator1.Visible, Form.Liberator2.Visible}))
         Raise(Form.Profile_combobox, "MouseUp", Mouse(5, 5))
 
-        StartDevice(3)
-        Refresh()
+        Replug(3)
         Assert.Equal({True, True, True, False}, Ui(Function() New Boolean() {Form.ic_1P.Visible, Form.ic_2P.Visible, Form.ic_3P.Visible, Form.ic_4P.Visible}))
         Raise(Form.Profile_combobox, "MouseUp", Mouse(5, 5))
         Assert.Equal({True, True, True, False}, Ui(Function() New Boolean() {Form.Liberator1.Visible, Form.Liberator2.Visible, Form.Liberator3.Visible, Form.Liberator4.Visible}))
@@ -56,25 +54,24 @@ Public Class DeviceTests
     <Fact>
     Public Sub ChooseUnit2_LoadsItsProfileAndLaterFramesAddressUnit2()
         AddProfile("UnitTwo")
-        UnitProfiles("Default", "UnitTwo")
-        Choose("Default")
+        UnitProfiles(Shipped)
         ChooseUnit(2)
-        Assert.Equal("UnitTwo", Ui(Function() Form.txtProfile名稱.Text))
+        Assert.Equal(Shipped(1), Ui(Function() Form.txtProfile名稱.Text))
         Assert.Equal("2P", Ui(Function() Form.Liberator0.Text))
+        Choose("UnitTwo")
         AfterApplyPause()
         DeviceSaid()
         Click(Form.btn按鍵Apply)
         Dim said As List(Of String) = DeviceSaid()
         Assert.Equal(30, said.Where(Function(l) l.StartsWith("unit 2 button")).Count())
-        Assert.Equal({"Default", "UnitTwo"}, File.ReadAllLines(Folder & "Profile_name.txt").Take(2))
+        Assert.Equal({Shipped(0), "UnitTwo"}, File.ReadAllLines(Folder & "Profile_name.txt").Take(2))
         Drain()
         ChooseUnit(1)
     End Sub
 
     <Fact>
     Public Sub NoDevice_PleaseConnectAndApplyOpensPopConnect()
-        StopDevice()
-        Refresh()
+        Replug(0)
         Assert.True(Ui(Function() Form.Link_status_msg.Visible))
         Assert.Equal("Please Connect LIBERATOR", Ui(Function() Form.Link_status_msg.Text))
         Choose("Default")
@@ -84,8 +81,7 @@ Public Class DeviceTests
         Raise(Form.btnLEDApply, "Click", wait:=False)
         Assert.Equal("Please check device connect status", Answer(Of PopConnect)())
 
-        StartDevice(3)
-        Refresh()
+        Replug(3)
         Assert.False(Ui(Function() Form.Link_status_msg.Visible))
     End Sub
 
@@ -94,27 +90,15 @@ Public Class DeviceTests
         AddProfile("Lost")
         UnitProfiles("Lost", "Lost", "Lost")
         ChooseUnit(3)
-        StartDevice(2)
-        Refresh()
-        Raise(Form.btn光線_Save, "Click")
+        Replug(2)
         Dim log As String = Folder & "log/" & Now.ToString("yyyyMMdd") & ".log"
         Dim before As Integer = File.ReadAllLines(log).Count(Function(l) l.Contains("send again:42 4D 34"))
-        For i As Integer = 1 To 12
-            Ui(Sub()
-                   For j As Integer = 0 To AL待處理指令.Count - 1
-                       Dim pending As my收發資料 = CType(AL待處理指令(j), my收發資料)
-                       pending.開始時間 = pending.開始時間.AddSeconds(-4)
-                       AL待處理指令(j) = pending
-                   Next
-               End Sub)
-            Raise(Form.Timer1, "Tick")
-        Next
-        Assert.Equal(0, Drain())
+        Raise(Form.btn光線_Save, "Click")
+        Assert.True(Until(Function() Waiting() = 0, 20))
         Assert.Equal(3, File.ReadAllLines(log).Count(Function(l) l.Contains("send again:42 4D 34")) - before)
         Assert.DoesNotContain(DeviceSaid(), Function(l) l.StartsWith("unit 3"))
 
-        StartDevice(3)
-        Refresh()
+        Replug(3)
         ChooseUnit(1)
     End Sub
     <Fact>
@@ -127,6 +111,8 @@ Public Class DeviceTests
         For Each row In {New With {.Control = CType(Form.Liberator2, Control), .Y = 115}, New With {.Control = CType(Form.Liberator3_profile, Control), .Y = 150}, New With {.Control = CType(Form.Liberator4, Control), .Y = 185}}
             Raise(row.Control, "MouseMove", Mouse(5, 5, MouseButtons.None))
             Assert.Equal(highlight.ToArgb(), Ui(Function() row.Control.BackColor.ToArgb()))
+            ' The hover strip lies behind the row, whose text stays visible.
+            Assert.True(Ui(Function() Form.Panel1.Controls.GetChildIndex(Form.combobox_list_hover) > Form.Panel1.Controls.GetChildIndex(row.Control)))
             Assert.Equal(row.Y, Ui(Function() Form.combobox_list_hover.Top))
         Next
         Assert.NotEqual(highlight.ToArgb(), Ui(Function() Form.Liberator1.BackColor.ToArgb()))

@@ -16,6 +16,8 @@ Public Class LightTests
     Public Sub OwnProfile_EffectColourBrightnessSpeedAreSavedSentAndDefaultBringsThemBack()
         AddProfile("Lights")
         Raise(Form.btn光線, "MouseUp", Mouse(5, 5))
+        ' A new profile's colour is on the palette and stays as it is.
+        Assert.Equal({0, 255, 255}, Led().Take(3))
         Click(Form.btnLight2)
         Assert.Equal(2, Led()(3))
         Assert.Equal(my呼吸燈效果.B_Monochromebreathing, 目前正在使用的呼吸燈效果)
@@ -80,6 +82,7 @@ Public Class LightTests
         Click(Form.btnLight2)
         Assert.Equal("Default can't modify", Ui(Function() Form.img_pop_up_text1.Text))
         Assert.True(Ui(Function() Form.img_pop_up_text1.Visible))
+        Assert.True(Ui(Function() Form.Panel光線.Controls.GetChildIndex(Form.img_pop_up_text1) < Form.Panel光線.Controls.GetChildIndex(Form.img_pop_up1)))
         PickColour(100)
         Assert.Equal(before, Led())
         Raise(Form.btn按鈕, "MouseUp", Mouse(5, 5))

@@ -56,10 +56,16 @@ Public Class MacroTests
         OpenCell(100, 0)
         Raise(Form.txt輸入框, "KeyDown", New KeyEventArgs(Keys.B))
         OpenCell(100, 1)
-        Raise(Form.txt輸入框, "MouseDown", Mouse(5, 5, MouseButtons.Right))
+        ' A real right-click takes the right button and leaves no menu to eat the next click.
+        PointAt(Form.txt輸入框, 5, 5)
+        XDo("click 3")
+        Settle(300)
         Dim first As my巨集 = StepOf(profileButton1內容, 0), second As my巨集 = StepOf(profileButton1內容, 1)
         Assert.Equal({"B", "1", "1", "1", "0"}, {first.按鍵文字, first.步驟, first.duration, first.repeat, first.delay})
         Assert.Equal({"MOUSE_RIGHT", "2"}, {second.按鍵文字, second.步驟})
+        RealClick(Form.pic巨集輸入, 320, 27 + 5)
+        Assert.Equal("1,4", Ui(Function() CStr(Form.txt輸入框.Tag)))
+        Assert.True(Ui(Function() Form.txt輸入框.Visible))
 
         ' Step 3 for row 0, committed with Enter, sorts it after row 1.
         OpenCell(30, 0)

@@ -73,6 +73,13 @@ Public Class ProfileTests
         Choose("Scroll8")
         Assert.True(CType(Field("卷軸"), my卷軸).value > 1)
         Assert.Equal("  Left      / Macro1", Ui(Function() Form.btn巨集1.Text))
+        ' The wheel of the real mouse over the list scrolls it both ways.
+        PointAt(Form.PanelProfileList, 100, 300)
+        Dim notches As Integer = CType(Field("卷軸"), my卷軸).value
+        XDo("click --repeat " & notches & " --delay 100 4")
+        Assert.True(Until(Function() CType(Field("卷軸"), my卷軸).value = 1, 3))
+        XDo("click 5")
+        Assert.True(Until(Function() CType(Field("卷軸"), my卷軸).value = 2, 3))
         ' Dragging the thumb back to the top shows the first rows again.
         Raise(Form.PanelProfileList, "MouseDown", Mouse(240, 400))
         Raise(Form.PanelProfileList, "MouseMove", Mouse(240, 0))
@@ -161,6 +168,7 @@ Public Class ProfileTests
         Dim row As Integer = Ui(Function() AL頁籤列表.IndexOf("Old_name")) - (CType(Field("卷軸"), my卷軸).value - 1)
         Raise(Form.PanelProfileList, "MouseDoubleClick", Mouse(100, row * 74 + 20))
         Assert.True(Ui(Function() Form.Profile_rename.Visible))
+        Assert.Equal(row * 74 + 18, Ui(Function() Form.Profile_rename.Top))
         For Each refused As String In {"Default", " Spaced", ""}
             Ui(Sub() Form.Profile_rename.Text = refused)
             Raise(Form.Profile_rename, "PreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Enter))
@@ -197,6 +205,12 @@ Public Class ProfileTests
         AfterApplyPause()
         Raise(Form.btn按鍵Apply, "Click", wait:=False)
         Assert.Equal("Please select a profile", Answer(Of PopConnect)())
+
+        ' Default, which the list needs, is not deleted.
+        Choose("Default")
+        Raise(Form.btnDelete, "MouseUp", Mouse(5, 5), wait:=False)
+        Assert.True(Finished(), "Delete asked to delete Default")
+        Assert.True(File.Exists(Folder & "userProfile/Default.profile"))
     End Sub
 
     <Fact>

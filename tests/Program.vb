@@ -9,22 +9,24 @@ Public Class ProgramFixture
         For Each f As String In Directory.GetFiles(Folder & "userProfile")
             File.Delete(f)
         Next
-        For Each f As String In {"Profile_name.txt", "com.txt", "Hyperlink.txt"}
+        For Each f As String In {"com.txt", "Hyperlink.txt"}
             File.Delete(Folder & f)
         Next
+        Shipped = File.ReadAllLines(Folder & "Profile_name.txt")
         StartDevice(3)
         StartProgram()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        StopDevice()
-        ' Any dialog a failed test left open is closed first.
+        ' Any dialog a failed test left open is closed first; the device goes once the program has.
         Ui(Sub()
                For Each open As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot Form).ToList()
                    open.Close()
                Next
                Application.ExitThread()
            End Sub)
+        UiThread.Join(10000)
+        StopDevice()
     End Sub
 End Class
 
@@ -51,26 +53,29 @@ Friend Module Program
     ''' <summary>What the window showed once started: the first listed profile and its first step.</summary>
     Public FirstListed, FirstStepKey As String
     Public UnitsShown As Boolean()
+    ''' <summary>The profile of each unit as Profile_name.txt ships with the program.</summary>
+    Public Shipped As String()
     Public ReadOnly Errors As New List(Of Exception)
+    Public UiThread As Thread
     Private device As Process
     Private ReadOnly deviceLines As New List(Of String)
 
     Public Sub StartProgram()
         Dim shown As New ManualResetEvent(False)
-        Dim uiThread As New Thread(Sub()
+        UiThread = New Thread(Sub()
                                  AddHandler Application.ThreadException, Sub(s, e) Errors.Add(e.Exception)
                                  Form = Global.FensaNex.My.MyProject.Forms.FrmMain
                                  AddHandler Form.Shown, Sub() shown.Set()
                                  Application.Run(Form)
                              End Sub)
-        uiThread.SetApartmentState(ApartmentState.STA)
-        uiThread.IsBackground = True
-        uiThread.Start()
+        UiThread.SetApartmentState(ApartmentState.STA)
+        UiThread.IsBackground = True
+        UiThread.Start()
         Assert.True(shown.WaitOne(60000), "the main window did not show")
         Thread.Sleep(500)
         FirstListed = Ui(Function() CStr(AL頁籤列表(0)))
         FirstStepKey = StepOf(profileButton1內容, 0).按鍵文字
-        Until(Function() Ui(Function() Not Form.Timer1.Enabled))
+        Answered(3)
         UnitsShown = Ui(Function() New Boolean() {Form.ic_1P.Visible, Form.ic_2P.Visible, Form.ic_3P.Visible, Form.ic_4P.Visible})
     End Sub
 
@@ -233,21 +238,41 @@ Friend Module Program
         If Ui(Function() Form.txtProfile名稱.Text) <> name Then Choose(name)
     End Sub
 
-    ''' <summary>Presses refresh and waits until Timer1 has read the device's answers.</summary>
+    ''' <summary>Waits until the running Timer1 has read the answers to the connection tests of
+    ''' the units present.</summary>
+    Public Function Answered(ByVal units As Integer) As Boolean
+        Return Until(Function() Ui(Function() AL待處理指令.Cast(Of my收發資料)().Count(Function(p) (p.data(2) And &HF) = 0)) <= 4 - units)
+    End Function
+
+    ''' <summary>Presses refresh and waits until the three units have answered.</summary>
     Public Sub Refresh()
         Raise(Form.btn_fresh, "MouseUp", Mouse(5, 5))
-        Assert.True(Until(Function() Ui(Function() Not Form.Timer1.Enabled)))
+        Assert.True(Answered(3))
     End Sub
 
-    ''' <summary>Lets Timer1 read the device's answers; returns how many sent button or light frames
-    ''' still wait for one (unanswered connection tests aside).</summary>
+    ''' <summary>
+    ''' Takes the device away (0) or puts one with this many units in its place, and presses refresh
+    ''' at once: both in one call on the UI thread, so that no tick of Timer1 reads the closed port
+    ''' in between, which throws.
+    ''' </summary>
+    Public Sub Replug(ByVal units As Integer)
+        Ui(Sub()
+               If units = 0 Then StopDevice() Else StartDevice(units)
+               Raise(Form.btn_fresh, "MouseUp", Mouse(5, 5))
+           End Sub)
+        Assert.True(Answered(units))
+    End Sub
+
+    ''' <summary>Frames sent and not yet answered, connection tests aside.</summary>
+    Public Function Waiting() As Integer
+        Return Ui(Function() AL待處理指令.Cast(Of my收發資料)().Count(Function(p) (p.data(2) And &HF) <> 0))
+    End Function
+
+    ''' <summary>Lets the running Timer1 read the device's answers; returns how many sent button or
+    ''' light frames still wait for one after 8 seconds, before an unanswered one is dropped.</summary>
     Public Function Drain() As Integer
-        Dim waiting As Func(Of Integer) = Function() Ui(Function() AL待處理指令.Cast(Of my收發資料)().Count(Function(p) (p.data(2) And &HF) <> 0))
-        For i As Integer = 1 To 80
-            If waiting() = 0 Then Exit For
-            Raise(Form.Timer1, "Tick")
-        Next
-        Return waiting()
+        Until(Function() Waiting() = 0, 8)
+        Return Waiting()
     End Function
 
     ''' <summary>Apply refuses a second press within 3 seconds; this waits that out.</summary>
