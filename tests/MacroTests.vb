@@ -63,9 +63,14 @@ Public Class MacroTests
         Dim first As my巨集 = StepOf(profileButton1內容, 0), second As my巨集 = StepOf(profileButton1內容, 1)
         Assert.Equal({"B", "1", "1", "1", "0"}, {first.按鍵文字, first.步驟, first.duration, first.repeat, first.delay})
         Assert.Equal({"MOUSE_RIGHT", "2"}, {second.按鍵文字, second.步驟})
-        RealClick(Form.pic巨集輸入, 320, 27 + 5)
+        PointAt(Form.pic巨集輸入, 320, 27 + 5)
+        XDo("click 1")
+        Settle(300)
         Assert.Equal("1,4", Ui(Function() CStr(Form.txt輸入框.Tag)))
         Assert.True(Ui(Function() Form.txt輸入框.Visible))
+        ' The pointer leaving the box commits the cell.
+        PointAt(Form.Panel1, 10, 10)
+        Settle(300)
 
         ' Step 3 for row 0, committed with Enter, sorts it after row 1.
         OpenCell(30, 0)
