@@ -94,7 +94,7 @@ Public Class DeviceTests
         Dim log As String = Folder & "log/" & Now.ToString("yyyyMMdd") & ".log"
         Dim before As Integer = File.ReadAllLines(log).Count(Function(l) l.Contains("send again:42 4D 34"))
         Raise(Form.btn光線_Save, "Click")
-        Assert.True(Until(Function() Waiting() = 0, 20))
+        Assert.True(Until(Function() Pending(False) = 0, 20))
         Assert.Equal(3, File.ReadAllLines(log).Count(Function(l) l.Contains("send again:42 4D 34")) - before)
         Assert.DoesNotContain(DeviceSaid(), Function(l) l.StartsWith("unit 3"))
 

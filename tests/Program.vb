@@ -238,10 +238,15 @@ Friend Module Program
         If Ui(Function() Form.txtProfile名稱.Text) <> name Then Choose(name)
     End Sub
 
+    ''' <summary>Sent frames not yet answered: the connection tests, or the others.</summary>
+    Public Function Pending(ByVal connectionTests As Boolean) As Integer
+        Return Ui(Function() AL待處理指令.Cast(Of my收發資料)().Count(Function(p) ((p.data(2) And &HF) = 0) = connectionTests))
+    End Function
+
     ''' <summary>Waits until the running Timer1 has read the answers to the connection tests of
     ''' the units present.</summary>
     Public Function Answered(ByVal units As Integer) As Boolean
-        Return Until(Function() Ui(Function() AL待處理指令.Cast(Of my收發資料)().Count(Function(p) (p.data(2) And &HF) = 0)) <= 4 - units)
+        Return Until(Function() Pending(True) <= 4 - units)
     End Function
 
     ''' <summary>Presses refresh and waits until the three units have answered.</summary>
@@ -263,16 +268,11 @@ Friend Module Program
         Assert.True(Answered(units))
     End Sub
 
-    ''' <summary>Frames sent and not yet answered, connection tests aside.</summary>
-    Public Function Waiting() As Integer
-        Return Ui(Function() AL待處理指令.Cast(Of my收發資料)().Count(Function(p) (p.data(2) And &HF) <> 0))
-    End Function
-
     ''' <summary>Lets the running Timer1 read the device's answers; returns how many sent button or
     ''' light frames still wait for one after 8 seconds, before an unanswered one is dropped.</summary>
     Public Function Drain() As Integer
-        Until(Function() Waiting() = 0, 8)
-        Return Waiting()
+        Until(Function() Pending(False) = 0, 8)
+        Return Pending(False)
     End Function
 
     ''' <summary>Apply refuses a second press within 3 seconds; this waits that out.</summary>
