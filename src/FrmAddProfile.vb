@@ -76,6 +76,15 @@ Public Class FrmAddProfile
         btn_close_press = Image.FromFile(Application.StartupPath & "/export/btn_close_press.png")
     End Sub
 
+    ''' <summary>
+    ''' The images read from export are released with the dialog, which frees their files.
+    ''' </summary>
+    Private Sub FrmAddProfile_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        For Each 圖片 As Image In {btn_import_nor, btn_import_over, btn_import_press, imgBtn普通, imgBtn經過, imgBtn按下, btn_close_nor, btn_close_over, btn_close_press}
+            If 圖片 IsNot Nothing Then 圖片.Dispose()
+        Next
+    End Sub
+
     Private Sub btnX_Click(sender As Object, e As EventArgs) Handles btnX.Click
     End Sub
 
@@ -170,7 +179,7 @@ Public Class FrmAddProfile
     Private Sub btnAdd_MouseUp(sender As Object, e As MouseEventArgs) Handles btnAdd.MouseUp
         btnAdd.Image = imgBtn普通
         'ADD按鈕
-        If txtProfile名稱.Text Is "" Then
+        If txtProfile名稱.Text = "" Then
             Exit Sub
         End If
         Dim profilePath As String = Application.StartupPath & "\userProfile\" & txtProfile名稱.Text & ".profile"
@@ -231,10 +240,10 @@ Public Class FrmAddProfile
     End Sub
 
     ''' <summary>
-    ''' Only PictureBox1_MouseMove sets profile序列. These label handlers just recolor and move the
-    ''' bar.
+    ''' A row hovered on its label is the row that a release there takes, as over PictureBox1.
     ''' </summary>
     Private Sub Label5_MouseMove(sender As Object, e As MouseEventArgs) Handles Label5.MouseMove
+        profile序列 = 1
         Label5.BackColor = Color.FromArgb(101, 25, 247)
         Label6.BackColor = Color.FromArgb(34, 36, 40)
         Label7.BackColor = Color.FromArgb(34, 36, 40)
@@ -243,6 +252,7 @@ Public Class FrmAddProfile
     End Sub
 
     Private Sub Label6_MouseMove(sender As Object, e As MouseEventArgs) Handles Label6.MouseMove
+        profile序列 = 2
         Label5.BackColor = Color.FromArgb(34, 36, 40)
         Label6.BackColor = Color.FromArgb(101, 25, 247)
         Label7.BackColor = Color.FromArgb(34, 36, 40)
@@ -251,6 +261,7 @@ Public Class FrmAddProfile
     End Sub
 
     Private Sub Label7_MouseMove(sender As Object, e As MouseEventArgs) Handles Label7.MouseMove
+        profile序列 = 3
         Label5.BackColor = Color.FromArgb(34, 36, 40)
         Label6.BackColor = Color.FromArgb(34, 36, 40)
         Label7.BackColor = Color.FromArgb(101, 25, 247)
@@ -259,6 +270,7 @@ Public Class FrmAddProfile
     End Sub
 
     Private Sub Label8_MouseMove(sender As Object, e As MouseEventArgs) Handles Label8.MouseMove
+        profile序列 = 4
         Label5.BackColor = Color.FromArgb(34, 36, 40)
         Label6.BackColor = Color.FromArgb(34, 36, 40)
         Label7.BackColor = Color.FromArgb(34, 36, 40)
@@ -325,6 +337,9 @@ Public Class FrmAddProfile
         ElseIf e.Y + 135 > ScrollBar.Location.Y Then
             If (MyProfile.Length - 1) > 3 Then
                 卷軸.value += 1
+                If 卷軸.value > 卷軸.Max Then
+                    卷軸.value = 卷軸.Max
+                End If
             End If
         End If
         If 卷軸.value = 卷軸.Max Then
@@ -467,7 +482,7 @@ Public Class FrmAddProfile
             End If
         Else
             For i = 0 To 3
-                If IO.Path.GetExtension(MyProfile(i)).ToLower = ".profile" Then
+                If IO.Path.GetExtension(MyProfile(i + 卷軸.value - 1)).ToLower = ".profile" Then
                     If i = 0 Then
                         Label5.Text = IO.Path.GetFileNameWithoutExtension(MyProfile(i + 卷軸.value - 1))
                         Label5.ForeColor = Color.White
@@ -485,12 +500,12 @@ Public Class FrmAddProfile
 
     ''' <summary>
     ''' Drags the thumb. Y is relative to the thumb. The last Y is 0 after release, so the first
-    ''' move is measured from the thumb's top.
+    ''' move is measured from the thumb's top; when the thumb moves, the last Y moves with it.
     ''' </summary>
     Private Function 卷軸移動(Y座標 As Integer) As Boolean
         Dim 每格座標 As Integer
-        ' At most one step every 100 ms.
-        If Now.Subtract(滑鼠所在項目上次繪製時間).TotalMilliseconds < 100 Then
+        ' At most one step every 100 ms. With Max 0 there is nothing to scroll.
+        If 卷軸.Max = 0 OrElse Now.Subtract(滑鼠所在項目上次繪製時間).TotalMilliseconds < 100 Then
             Return False
         End If
 
@@ -519,11 +534,13 @@ Public Class FrmAddProfile
             End If
             上次卷軸點選座標 = Y座標
         End If
+        Dim 原位置 As Integer = ScrollBar.Top
         If 卷軸.value = 卷軸.Max Then
             ScrollBar.Location = New Point(526, 237)
         Else
             ScrollBar.Location = New Point(526, 167 + 卷軸.value * (68 \ 卷軸.Max))
         End If
+        上次卷軸點選座標 -= ScrollBar.Top - 原位置
         滑鼠所在項目上次繪製時間 = Now
         ' Every path returns False, and the shown caller ignores the result.
         Return False

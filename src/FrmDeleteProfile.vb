@@ -37,6 +37,15 @@ Public Class FrmDeleteProfile
         btn_close_press = System.Drawing.Image.FromFile(Application.StartupPath & "/export/btn_close_press.png")
     End Sub
 
+    ''' <summary>
+    ''' The images read from export are released with the dialog, which frees their files.
+    ''' </summary>
+    Private Sub FrmDeleteProfile_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        For Each 圖片 As Image In {imgBtn普通, imgBtn經過, imgBtn按下, btn_close_nor, btn_close_over, btn_close_press}
+            If 圖片 IsNot Nothing Then 圖片.Dispose()
+        Next
+    End Sub
+
 #Region "btnX"
     Private Sub btnX_Click(sender As Object, e As EventArgs) Handles btnX.Click
 
@@ -104,6 +113,8 @@ Public Class FrmDeleteProfile
     End Sub
 
     Private Sub btnDelete_MouseUp(sender As Object, e As MouseEventArgs) Handles btnDelete.MouseUp
+        ' Only a left-button release over the button deletes.
+        If e.Button <> MouseButtons.Left OrElse Not btnDelete.ClientRectangle.Contains(e.Location) Then Exit Sub
 
         Try
             ' The path comes from the hidden label's Tag, which the caller must set before showing

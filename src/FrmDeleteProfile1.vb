@@ -30,6 +30,15 @@ Public Class FrmDeleteProfile1
 
     End Sub
 
+    ''' <summary>
+    ''' The images read from export are released with the dialog, which frees their files.
+    ''' </summary>
+    Private Sub FrmDeleteProfile1_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        For Each 圖片 As Image In {imgBtn普通, imgBtn經過, imgBtn按下, btn_close_nor, btn_close_over, btn_close_press}
+            If 圖片 IsNot Nothing Then 圖片.Dispose()
+        Next
+    End Sub
+
 
     Private Sub btnX_MouseDown(sender As Object, e As MouseEventArgs) Handles btnX.MouseDown
         btnX.Image = btn_close_press
@@ -79,6 +88,8 @@ Public Class FrmDeleteProfile1
     End Sub
 
     Private Sub btnDelete_MouseUp(sender As Object, e As MouseEventArgs) Handles btnDelete.MouseUp
+        ' Only a left-button release over the button deletes.
+        If e.Button <> MouseButtons.Left OrElse Not btnDelete.ClientRectangle.Contains(e.Location) Then Exit Sub
         Try
             ' The path comes from the hidden label's Tag, which the caller must set. A missing
             ' file raises nothing, while an empty or Nothing path throws and is only logged.

@@ -56,6 +56,15 @@ Public Class FrmEditProfile
         btn_close_press = Image.FromFile(Application.StartupPath & "/export/btn_close_press.png")
     End Sub
 
+    ''' <summary>
+    ''' The images read from export are released with the dialog, which frees their files.
+    ''' </summary>
+    Private Sub FrmEditProfile_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        For Each 圖片 As Image In {btn_import_nor, btn_import_over, btn_import_press, imgBtn普通, imgBtn經過, imgBtn按下, btn_close_nor, btn_close_over, btn_close_press}
+            If 圖片 IsNot Nothing Then 圖片.Dispose()
+        Next
+    End Sub
+
     Private Sub btnExprot_Click(sender As Object, e As EventArgs)
         寫入檔案(Application.StartupPath & "\userProfile\" & txtProfile名稱.Text & ".txt")
     End Sub
@@ -149,13 +158,13 @@ Public Class FrmEditProfile
     Private Sub btnSave_MouseUp(sender As Object, e As MouseEventArgs) Handles btnSave.MouseUp
         btnSave.Image = imgBtn普通
 
-        If txtProfile名稱.Text Is "" Then Exit Sub
+        If txtProfile名稱.Text = "" Then Exit Sub
         Dim filename As String = Application.StartupPath & "\userProfile\" & txtProfile名稱.Text & ".profile"
         If IO.File.Exists(filename) Then
             If MsgBox("Attention! the file already exists! do you want to overwrite it?", vbYesNo, 對話方塊標題) = MsgBoxResult.Yes Then
-                ' When the existing file is the one being renamed (case-sensitive compare), it is
-                ' kept. Deleting it would leave nothing to rename or replace.
-                If String.Compare(F.txtProfile名稱.Text, txtProfile名稱.Text) <> 0 Then
+                ' When the existing file is the one being renamed (compared ignoring case, as file
+                ' names are), it is kept. Deleting it would leave nothing to rename or replace.
+                If String.Compare(F.txtProfile名稱.Text, txtProfile名稱.Text, True) <> 0 Then
                     My.Computer.FileSystem.DeleteFile(Application.StartupPath & "\userProfile\" & txtProfile名稱.Text & ".profile")
                 End If
             Else
@@ -189,8 +198,8 @@ Public Class FrmEditProfile
     Private Sub PictureBox1_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseMove
         pop_combobox_list_hover.Visible = True
         ' Rows are 30 px bands of PictureBox1, starting at local Y 31. A point exactly on a
-        ' boundary (31, 62, 92, 122, 152), or above 31, leaves profile序列 unchanged. Only this
-        ' handler sets profile序列; the Label handlers below only recolour.
+        ' boundary (31, 62, 92, 122, 152), or above 31, leaves profile序列 unchanged. The Label
+        ' handlers below set it for the row hovered on its label.
         If e.Y > 31 And e.Y < 62 Then
             profile序列 = 1
             Label5.BackColor = Color.FromArgb(101, 25, 247)
@@ -223,6 +232,7 @@ Public Class FrmEditProfile
     End Sub
 
     Private Sub Label5_MouseMove(sender As Object, e As MouseEventArgs) Handles Label5.MouseMove
+        profile序列 = 1
         Label5.BackColor = Color.FromArgb(101, 25, 247)
         Label6.BackColor = Color.FromArgb(34, 36, 40)
         Label7.BackColor = Color.FromArgb(34, 36, 40)
@@ -230,6 +240,7 @@ Public Class FrmEditProfile
         pop_combobox_list_hover.Location = New Point(197, 167)
     End Sub
     Private Sub Label6_MouseMove(sender As Object, e As MouseEventArgs) Handles Label6.MouseMove
+        profile序列 = 2
         Label5.BackColor = Color.FromArgb(34, 36, 40)
         Label6.BackColor = Color.FromArgb(101, 25, 247)
         Label7.BackColor = Color.FromArgb(34, 36, 40)
@@ -237,6 +248,7 @@ Public Class FrmEditProfile
         pop_combobox_list_hover.Location = New Point(197, 197)
     End Sub
     Private Sub Label7_MouseMove(sender As Object, e As MouseEventArgs) Handles Label7.MouseMove
+        profile序列 = 3
         Label5.BackColor = Color.FromArgb(34, 36, 40)
         Label6.BackColor = Color.FromArgb(34, 36, 40)
         Label7.BackColor = Color.FromArgb(101, 25, 247)
@@ -244,6 +256,7 @@ Public Class FrmEditProfile
         pop_combobox_list_hover.Location = New Point(197, 227)
     End Sub
     Private Sub Label8_MouseMove(sender As Object, e As MouseEventArgs) Handles Label8.MouseMove
+        profile序列 = 4
         Label5.BackColor = Color.FromArgb(34, 36, 40)
         Label6.BackColor = Color.FromArgb(34, 36, 40)
         Label7.BackColor = Color.FromArgb(34, 36, 40)
@@ -301,6 +314,7 @@ Public Class FrmEditProfile
         ElseIf e.Y + 135 > ScrollBar.Location.Y Then
             If files.Length - 1 > 3 Then
                 卷軸.value += 1
+                If 卷軸.value > 卷軸.Max Then 卷軸.value = 卷軸.Max
             End If
         End If
         If 卷軸.value = 卷軸.Max Then
@@ -432,7 +446,7 @@ Public Class FrmEditProfile
             End If
         Else
             For i As Integer = 0 To 3
-                If IO.Path.GetExtension(files(i)).ToLower = ".profile" Then
+                If IO.Path.GetExtension(files(i + 卷軸.value - 1)).ToLower = ".profile" Then
                     If i = 0 Then
                         Label5.Text = IO.Path.GetFileNameWithoutExtension(files(i + 卷軸.value - 1))
                         Label5.ForeColor = Color.White
@@ -455,14 +469,14 @@ Public Class FrmEditProfile
     ''' <summary>
     ''' Dragging is throttled. A move within 100 ms of the last redraw, or shorter than one item's
     ''' height, is ignored. Otherwise the value moves by whole items. With Max = 4 an item is 68 \ 4
-    ''' = 17 px, so a 40 px drag moves 2 items. The result is always False.
+    ''' = 17 px, so a 40 px drag moves 2 items. With Max 0 nothing moves. The result is always False.
     ''' </summary>
     Private Function 卷軸移動(Y座標 As Integer) As Boolean
-        If Now.Subtract(滑鼠所在項目上次繪製時間).TotalMilliseconds < 100 Then Return False
+        If 卷軸.Max = 0 OrElse Now.Subtract(滑鼠所在項目上次繪製時間).TotalMilliseconds < 100 Then Return False
         Dim 一個項目所佔高度 As Integer = 68 \ 卷軸.Max
         Dim 複數項目高度 As Integer
         ' 上次卷軸點選座標 is reset to 0 on MouseUp, so the first step of a drag is measured from the
-        ' thumb's own top edge, because e.Y is local to ScrollBar.
+        ' thumb's own top edge, because e.Y is local to ScrollBar; it moves with the thumb below.
         If Math.Abs(上次卷軸點選座標 - Y座標) < 一個項目所佔高度 Then
             Return False
         ElseIf 上次卷軸點選座標 < Y座標 Then
@@ -487,11 +501,13 @@ Public Class FrmEditProfile
 
         ' The thumb's track runs from Y 167 to 237. Integer division can leave it short of the
         ' bottom (Max = 3 gives 3 * 22 = 66, so Y 233), so the last position is pinned to 237.
+        Dim 原位置 As Integer = ScrollBar.Top
         If 卷軸.value = 卷軸.Max Then
             ScrollBar.Location = New Point(526, 237)
         Else
             ScrollBar.Location = New Point(526, 167 + (卷軸.value * (68 \ 卷軸.Max)))
         End If
+        上次卷軸點選座標 -= ScrollBar.Top - 原位置
         滑鼠所在項目上次繪製時間 = Now
         Return False
     End Function

@@ -268,7 +268,9 @@ Partial Public Class FrmMain
         G調色盤.DrawImage(bmp調色盤圖片, 0, 0, pic調色盤.Width, pic調色盤.Height)
         If is開始拖動顏色 Then
             If (String.Compare(txtProfile名稱.Text, "Default") <> 0) Then
-                G調色盤.DrawEllipse(New Pen(Brushes.White, 5), x - 11, 1, 22, 22)
+                Using 筆 As New Pen(Brushes.White, 5)
+                    G調色盤.DrawEllipse(筆, x - 11, 1, 22, 22)
+                End Using
             End If
             Dim c As Color
             c = bmp調色盤圖片.GetPixel(x, 2)

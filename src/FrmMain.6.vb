@@ -202,9 +202,9 @@ Partial Public Class FrmMain
 
     Private Sub btnAddprofile_Click(sender As Object, e As EventArgs) Handles btnAddprofile.Click
         Dim FrmAddProfile As New FrmAddProfile
-        ' Show returns at once, so the name is set on a form already on screen, and the list below
-        ' is reloaded without waiting for that form to close.
-        FrmAddProfile.Show()
+        ' ShowDialog returns once the form has closed, so the list below is reloaded with what was
+        ' added.
+        FrmAddProfile.ShowDialog()
         FrmAddProfile.txtProfile名稱.Text = txtProfile名稱.Text
         讀取profile列表()
         '載入profile列表

@@ -178,6 +178,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub PictureBox3_MouseUp(sender As Object, e As MouseEventArgs) Handles PictureBox3.MouseUp
+        機台comboboxflag = 0
         PictureBox3.Visible = False
         Liberator1.Visible = False
         Liberator2.Visible = False

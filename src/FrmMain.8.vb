@@ -427,8 +427,9 @@ Partial Public Class FrmMain
         Me.Text = e.X.ToString + ":" + e.Y.ToString
 
         Dim i As Integer = e.Y \ 27
-        ' Clicks below the tenth row, including the "Limit reached" line, are ignored.
-        If i >= 10 Then Exit Sub
+        ' Releases above the first row or below the tenth, including the "Limit reached" line, are
+        ' ignored.
+        If i < 0 Or i >= 10 Then Exit Sub
 
         '計算這一行Y的實際座標
         Dim j As Integer = (27 * (e.Y \ 27)) + 3
@@ -672,6 +673,7 @@ Partial Public Class FrmMain
 
         ' The Default profile draws text in a dimmer color and, below, skips the hover highlight.
         If String.Compare(txtProfile名稱.Text, "Default") = 0 Then
+            YC.Dispose()
             YC = New SolidBrush(Color.FromArgb(93, 79, 115))
         End If
 
@@ -735,6 +737,7 @@ Partial Public Class FrmMain
             End If
         Next
 
+        f.Dispose() : big.Dispose() : YC.Dispose() : RC.Dispose() : fsc.Dispose()
         pic巨集輸入.Image = bmp巨集內容
         pic巨集輸入.Refresh()
     End Sub

@@ -43,7 +43,6 @@ Partial Public Class FrmMain
                         End If
                     Next
                 Next
-                SendKeys.Send(CStr(512))
 
             ' Same two passes as Button1.
             Case my位置.Button2
@@ -69,7 +68,6 @@ Partial Public Class FrmMain
                         End If
                     Next
                 Next
-                SendKeys.Send(CStr(512))
 
             ' Same two passes as Button1.
             Case my位置.Button3
@@ -96,7 +94,6 @@ Partial Public Class FrmMain
                         End If
                     Next
                 Next
-                SendKeys.Send(CStr(512))
         End Select
     End Sub
 
@@ -290,7 +287,7 @@ Partial Public Class FrmMain
             Return 2
         ElseIf x > 60 And x < 125 And y > 130 And y < 245 Then
             Return 0
-        ElseIf x > 255 And x < 315 And y > 130 And y < 245 Then
+        ElseIf x > 255 And x < 320 And y > 130 And y < 245 Then
             Return 1
         End If
         Return -1

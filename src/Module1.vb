@@ -827,7 +827,6 @@ Module Module1
                     tmpButton.duration = Str_array(4)
                     tmpButton.repeat = Str_array(5)
                     tmpButton.delay = Str_array(6)
-                    tmpButton.是否使用 = True
                     profileButton2內容.Item(i) = tmpButton
                     i += 1
                 Loop
@@ -1086,12 +1085,10 @@ Module Module1
                 Return my按鍵定義.KEYBOARD_SCROLL_LOCK
             Case Windows.Forms.Keys.Pause
                 Return my按鍵定義.KEYBOARD_PAUSE
-            ' VolumeDown and VolumeUp return the mouse codes MOUSE_MIDDLE and MOUSE_RIGHT, 234 and
-            ' 233, not the KEYBOARD_VOLUME members.
             Case Windows.Forms.Keys.VolumeDown
-                Return my按鍵定義.MOUSE_MIDDLE
+                Return my按鍵定義.KEYBOARD_VOLUME_DOWN
             Case Windows.Forms.Keys.VolumeUp
-                Return my按鍵定義.MOUSE_RIGHT
+                Return my按鍵定義.KEYBOARD_VOLUME_UP
             Case Windows.Forms.Keys.NumLock
                 Return my按鍵定義.KEYPAD_NUM_LOCK_AND_CLEAR
             Case Windows.Forms.Keys.Divide

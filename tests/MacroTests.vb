@@ -91,6 +91,14 @@ Public Class MacroTests
         Raise(Form.pic巨集輸入, "MouseUp", Mouse(448, 5))
         Assert.Equal("MOUSE_RIGHT", StepOf(profileButton1內容, 0).按鍵文字)
         Assert.Equal("", StepOf(profileButton1內容, 9).按鍵文字)
+        ' A release dragged above the table opens no cell.
+        Raise(Form.pic巨集輸入, "MouseUp", Mouse(100, -30))
+        Assert.False(Ui(Function() Form.txt輸入框.Visible))
+
+        ' The volume keys are keyboard keys.
+        OpenCell(100, 5)
+        Raise(Form.txt輸入框, "KeyDown", New KeyEventArgs(Keys.VolumeUp))
+        Assert.Equal(my按鍵定義.KEYBOARD_VOLUME_UP, StepOf(profileButton1內容, 5).按鍵代碼)
     End Sub
 
     <Fact>

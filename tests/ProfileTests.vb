@@ -25,6 +25,7 @@ Public Class ProfileTests
         Assert.Equal({"2", "A", "200", "3", "40"}, {loaded.步驟, loaded.按鍵文字, loaded.duration, loaded.repeat, loaded.delay})
         Assert.True(loaded.是否使用)
         Assert.False(StepOf(profileButton1內容, 0).是否使用)
+        Assert.False(StepOf(profileButton2內容, 0).是否使用)
         Assert.Equal({10, 11, 12, 13, 14, 15, 16}, Ui(Function() profileLED內容.Take(7).ToArray()))
         Assert.Equal(31, File.ReadAllLines(path).Length)
     End Sub
@@ -61,13 +62,29 @@ Public Class ProfileTests
         Dim list As List(Of String) = Ui(Function() AL頁籤列表.Cast(Of String)().ToList())
         Assert.Equal("Default", list(0))
         Assert.True(list.IndexOf("Order_b") < list.IndexOf("Order_a") And list.IndexOf("Order_a") < list.IndexOf("Order_c"), String.Join(",", list))
+
+        ' With no Default file every file is still listed.
+        Choose("Default")
+        File.Move(Folder & "userProfile/Default.profile", Folder & "Default.away")
+        Try
+            Refresh()
+            Assert.Equal(list.Skip(1).OrderBy(Function(n) n), Ui(Function() AL頁籤列表.Cast(Of String)().OrderBy(Function(n) n).ToList()))
+        Finally
+            File.Move(Folder & "Default.away", Folder & "userProfile/Default.profile")
+            Refresh()
+        End Try
+    End Sub
+
+    ''' <summary>Adds the profiles Scroll1 to Scroll8 that are not there yet.</summary>
+    Private Sub AddEightProfiles()
+        For i As Integer = 1 To 8
+            If Not File.Exists(Folder & "userProfile/Scroll" & i & ".profile") Then AddProfile("Scroll" & i)
+        Next
     End Sub
 
     <Fact>
     Public Sub ChooseAndScroll_LoadsTheRowAndScrollsPastSeven()
-        For i As Integer = 1 To 8
-            If Not File.Exists(Folder & "userProfile/Scroll" & i & ".profile") Then AddProfile("Scroll" & i)
-        Next
+        AddEightProfiles()
         Choose("Default")
         Assert.Equal("MOUSE_LEFT", StepOf(profileButton1內容, 0).按鍵文字)
         Choose("Scroll8")
@@ -120,6 +137,117 @@ Public Class ProfileTests
         Assert.True(Until(Function() Ui(Function() Form.txtProfile名稱.Text) = "New_profile(2)"))
         Assert.Equal("button2_macro=Mouse Right,1,1,233,0,1,0", ProfileLines("New_profile(2)")(10))
         Assert.Equal("New_profile(2)", Ui(Function() AL頁籤列表(AL頁籤列表.Count - 1)))
+
+        ' The Add button waits for its dialog too, and lists what was added.
+        File.Delete(Folder & "userProfile/ByButton.profile")
+        Raise(Form.btnAddprofile, "Click", wait:=False)
+        Dim third As FrmAddProfile = WaitFor(Of FrmAddProfile)()
+        Ui(Sub() third.txtProfile名稱.Text = "ByButton")
+        Raise(third.btnAdd, "MouseUp", Mouse(5, 5))
+        Assert.True(Finished())
+        Assert.Contains("ByButton", Ui(Function() AL頁籤列表.Cast(Of String)().ToList()))
+    End Sub
+
+    ''' <summary>Opens the Add dialog, or the Edit dialog of the chosen profile, and its template list.</summary>
+    Private Function OpenTemplates(ByVal edit As Boolean) As Form
+        Dim dialog As Form
+        If edit Then
+            Raise(Form.btnEdit, "MouseUp", Mouse(5, 5), wait:=False)
+            dialog = WaitFor(Of FrmEditProfile)()
+        Else
+            Raise(Form.PanelProfileList, "MouseUp", Mouse(100, 550), wait:=False)
+            dialog = WaitFor(Of FrmAddProfile)()
+        End If
+        Raise(Part(dialog, "btnTemplate"), "MouseUp", Mouse(5, 5))
+        Return dialog
+    End Function
+
+    Private Function Part(ByVal dialog As Form, ByVal name As String) As Control
+        Return Ui(Function() dialog.Controls.Find(name, True)(0))
+    End Function
+
+    Private Function Thumb(ByVal dialog As Form) As my卷軸
+        Return Ui(Function() CType(dialog.GetType().GetField("卷軸", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), my卷軸))
+    End Function
+
+    Private Sub Cancel(ByVal dialog As Form)
+        Raise(Part(dialog, "btnCancel"), "MouseUp", Mouse(5, 5))
+        Assert.True(Finished())
+    End Sub
+
+    <Fact>
+    Public Sub TemplateList_HoveredLabelPagingAndThumbDragStayOnTheRows()
+        AddEightProfiles()
+        Choose("Scroll1")
+        For Each edit As Boolean In {False, True}
+            Dim dialog As Form = OpenTemplates(edit)
+            ' A release on the hovered label takes that label's row.
+            Raise(Part(dialog, "Label6"), "MouseMove", Mouse(5, 5))
+            Raise(Part(dialog, "Label6"), "MouseUp", Mouse(5, 5))
+            Assert.Equal(Ui(Function() Part(dialog, "Label6").Text), Ui(Function() Part(dialog, "txt檔名").Text))
+
+            ' Clicks below the thumb page down to the last position and no further.
+            Raise(Part(dialog, "btnTemplate"), "MouseUp", Mouse(5, 5))
+            Dim max As Integer = Thumb(dialog).Max
+            For i As Integer = 0 To max
+                Raise(Part(dialog, "PictureBox1"), "MouseDown", Mouse(100, 140))
+            Next
+            Assert.Equal(max, Thumb(dialog).value)
+
+            ' A drag moves the thumb under the pointer; the pointer held still there moves nothing.
+            Raise(Part(dialog, "btnTemplate"), "MouseUp", Mouse(5, 5))
+            Raise(Part(dialog, "btnTemplate"), "MouseUp", Mouse(5, 5))
+            Dim bar As Control = Part(dialog, "ScrollBar")
+            Raise(bar, "MouseDown", Mouse(5, 5))
+            Thread.Sleep(150)
+            Dim top As Integer = Ui(Function() bar.Top)
+            Raise(bar, "MouseMove", Mouse(5, 40))
+            Dim value As Integer = Thumb(dialog).value
+            Assert.True(value > 0)
+            Thread.Sleep(150)
+            Raise(bar, "MouseMove", Mouse(5, 40 - (Ui(Function() bar.Top) - top)))
+            Raise(bar, "MouseUp", Mouse(5, 5))
+            Assert.Equal(value, Thumb(dialog).value)
+            Cancel(dialog)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TemplateList_ThumbOfThreeProfilesOrFewerDoesNotMove()
+        AddProfile("Few")
+        Choose("Default")
+        Dim away As String = Folder & "away/"
+        Directory.CreateDirectory(away)
+        For Each f As String In Directory.GetFiles(Folder & "userProfile").Where(Function(n) Not n.EndsWith("Default.profile") And Not n.EndsWith("Few.profile"))
+            File.Move(f, away & Path.GetFileName(f))
+        Next
+        For i As Integer = 1 To 2
+            File.WriteAllText(Folder & "userProfile/note" & i & ".txt", "")
+        Next
+        Try
+            Refresh()
+            Choose("Few")
+            For Each edit As Boolean In {False, True}
+                Dim dialog As Form = OpenTemplates(edit)
+                Dim bar As Control = Part(dialog, "ScrollBar")
+                Assert.True(Ui(Function() bar.Visible))
+                Raise(bar, "MouseDown", Mouse(5, 5))
+                Thread.Sleep(150)
+                Raise(bar, "MouseMove", Mouse(5, 40))
+                Raise(bar, "MouseUp", Mouse(5, 5))
+                Assert.Equal(0, Thumb(dialog).value)
+                Cancel(dialog)
+            Next
+        Finally
+            Choose("Default")
+            For i As Integer = 1 To 2
+                File.Delete(Folder & "userProfile/note" & i & ".txt")
+            Next
+            For Each f As String In Directory.GetFiles(away)
+                File.Move(f, Folder & "userProfile/" & Path.GetFileName(f))
+            Next
+            Refresh()
+        End Try
     End Sub
 
     <Fact>
@@ -159,6 +287,11 @@ Public Class ProfileTests
         AnswerMessageBox("Yes")
         Assert.True(Until(Function() Ui(Function() Application.OpenForms.OfType(Of FrmEditProfile)().Count() = 0)))
         Assert.Equal("button1_macro=Mouse Left,1,1,232,0,1,0", ProfileLines("After")(0))
+
+        ' Default, which the list needs, is not edited.
+        Choose("Default")
+        Raise(Form.btnEdit, "MouseUp", Mouse(5, 5), wait:=False)
+        Assert.True(Finished(), "Edit opened on Default")
     End Sub
 
     <Fact>
