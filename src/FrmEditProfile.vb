@@ -173,11 +173,12 @@ Public Class FrmEditProfile
             End If
         End If
 
-        ' "None" means no template was chosen, so the current profile file is only renamed.
-        ' Otherwise the current file is deleted first and a new one is written from the loaded
-        ' template, which also works when the old and new names are equal.
+        ' "None" means no template was chosen, so the current profile file is only renamed; an
+        ' unchanged name leaves it as it is. Otherwise the current file is deleted first and a new
+        ' one is written from the loaded template, which also works when the old and new names are
+        ' equal.
         If txt檔名.Text = "None" Then
-            Rename(Application.StartupPath & "\userProfile\" & F.txtProfile名稱.Text & ".profile", Application.StartupPath & "\userProfile\" & txtProfile名稱.Text & ".profile")
+            If String.Compare(F.txtProfile名稱.Text, txtProfile名稱.Text) <> 0 Then Rename(Application.StartupPath & "\userProfile\" & F.txtProfile名稱.Text & ".profile", Application.StartupPath & "\userProfile\" & txtProfile名稱.Text & ".profile")
         Else
             My.Computer.FileSystem.DeleteFile(Application.StartupPath & "\userProfile\" & F.txtProfile名稱.Text & ".profile")
             寫入檔案(filename)

@@ -278,6 +278,14 @@ Public Class ProfileTests
         Assert.True(File.Exists(Folder & "userProfile/After.profile"))
         Assert.Contains("After", File.ReadAllLines(Folder & "Profile_name.txt"))
 
+        ' Saved under its own name, answered Yes, the profile stays.
+        Raise(Form.btnEdit, "MouseUp", Mouse(5, 5), wait:=False)
+        edit = WaitFor(Of FrmEditProfile)()
+        Raise(edit.btnSave, "MouseUp", Mouse(5, 5), wait:=False)
+        AnswerMessageBox("Yes")
+        Assert.True(Finished())
+        Assert.True(File.Exists(Folder & "userProfile/After.profile"))
+
         ' Rebuilt from the Default template under the same name.
         Raise(Form.btnEdit, "MouseUp", Mouse(5, 5), wait:=False)
         edit = WaitFor(Of FrmEditProfile)()
