@@ -205,7 +205,6 @@ Partial Public Class FrmMain
         ' ShowDialog returns once the form has closed, so the list below is reloaded with what was
         ' added.
         FrmAddProfile.ShowDialog()
-        FrmAddProfile.txtProfile名稱.Text = txtProfile名稱.Text
         讀取profile列表()
         '載入profile列表
         繪製profile列表()

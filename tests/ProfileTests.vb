@@ -64,13 +64,32 @@ Public Class ProfileTests
         Assert.True(list.IndexOf("Order_b") < list.IndexOf("Order_a") And list.IndexOf("Order_a") < list.IndexOf("Order_c"), String.Join(",", list))
 
         ' With no Default file every file is still listed.
+        WithoutFiles(Function(f) f.EndsWith("/Default.profile"),
+                     Sub() Assert.Equal(list.Skip(1).OrderBy(Function(n) n), Ui(Function() AL頁籤列表.Cast(Of String)().OrderBy(Function(n) n).ToList())))
+    End Sub
+
+    ''' <summary>
+    ''' Chooses Default, moves the files of userProfile that match out of it and refreshes, runs the
+    ''' body, then leaves userProfile as it was and refreshes again.
+    ''' </summary>
+    Private Sub WithoutFiles(ByVal away As Func(Of String, Boolean), ByVal body As Action)
         Choose("Default")
-        File.Move(Folder & "userProfile/Default.profile", Folder & "Default.away")
+        Dim before As String() = Directory.GetFiles(Folder & "userProfile")
+        Dim aside As String = Folder & "away/"
+        Directory.CreateDirectory(aside)
+        For Each f As String In before.Where(away)
+            File.Move(f, aside & Path.GetFileName(f))
+        Next
         Try
             Refresh()
-            Assert.Equal(list.Skip(1).OrderBy(Function(n) n), Ui(Function() AL頁籤列表.Cast(Of String)().OrderBy(Function(n) n).ToList()))
+            body()
         Finally
-            File.Move(Folder & "Default.away", Folder & "userProfile/Default.profile")
+            For Each f As String In Directory.GetFiles(Folder & "userProfile").Except(before)
+                File.Delete(f)
+            Next
+            For Each f As String In Directory.GetFiles(aside)
+                File.Move(f, Folder & "userProfile/" & Path.GetFileName(f))
+            Next
             Refresh()
         End Try
     End Sub
@@ -167,7 +186,7 @@ Public Class ProfileTests
     End Function
 
     Private Function Thumb(ByVal dialog As Form) As my卷軸
-        Return Ui(Function() CType(dialog.GetType().GetField("卷軸", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), my卷軸))
+        Return CType(Field("卷軸", dialog), my卷軸)
     End Function
 
     Private Sub Cancel(ByVal dialog As Form)
@@ -215,39 +234,26 @@ Public Class ProfileTests
     <Fact>
     Public Sub TemplateList_ThumbOfThreeProfilesOrFewerDoesNotMove()
         AddProfile("Few")
-        Choose("Default")
-        Dim away As String = Folder & "away/"
-        Directory.CreateDirectory(away)
-        For Each f As String In Directory.GetFiles(Folder & "userProfile").Where(Function(n) Not n.EndsWith("Default.profile") And Not n.EndsWith("Few.profile"))
-            File.Move(f, away & Path.GetFileName(f))
-        Next
-        For i As Integer = 1 To 2
-            File.WriteAllText(Folder & "userProfile/note" & i & ".txt", "")
-        Next
-        Try
-            Refresh()
-            Choose("Few")
-            For Each edit As Boolean In {False, True}
-                Dim dialog As Form = OpenTemplates(edit)
-                Dim bar As Control = Part(dialog, "ScrollBar")
-                Assert.True(Ui(Function() bar.Visible))
-                Raise(bar, "MouseDown", Mouse(5, 5))
-                Thread.Sleep(150)
-                Raise(bar, "MouseMove", Mouse(5, 40))
-                Raise(bar, "MouseUp", Mouse(5, 5))
-                Assert.Equal(0, Thumb(dialog).value)
-                Cancel(dialog)
-            Next
-        Finally
-            Choose("Default")
-            For i As Integer = 1 To 2
-                File.Delete(Folder & "userProfile/note" & i & ".txt")
-            Next
-            For Each f As String In Directory.GetFiles(away)
-                File.Move(f, Folder & "userProfile/" & Path.GetFileName(f))
-            Next
-            Refresh()
-        End Try
+        WithoutFiles(Function(f) Not f.EndsWith("/Default.profile") And Not f.EndsWith("/Few.profile"),
+                     Sub()
+                         ' Two profiles and two other files: the thumb shows, with nothing to scroll.
+                         For i As Integer = 1 To 2
+                             File.WriteAllText(Folder & "userProfile/note" & i & ".txt", "")
+                         Next
+                         Choose("Few")
+                         For Each edit As Boolean In {False, True}
+                             Dim dialog As Form = OpenTemplates(edit)
+                             Dim bar As Control = Part(dialog, "ScrollBar")
+                             Assert.True(Ui(Function() bar.Visible))
+                             Raise(bar, "MouseDown", Mouse(5, 5))
+                             Thread.Sleep(150)
+                             Raise(bar, "MouseMove", Mouse(5, 40))
+                             Raise(bar, "MouseUp", Mouse(5, 5))
+                             Assert.Equal(0, Thumb(dialog).value)
+                             Cancel(dialog)
+                         Next
+                         Choose("Default")
+                     End Sub)
     End Sub
 
     <Fact>

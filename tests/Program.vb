@@ -119,8 +119,10 @@ Friend Module Program
         Raise(target, "KeyUp", New KeyEventArgs(k), wait)
     End Sub
 
-    Public Function Field(ByVal name As String) As Object
-        Return Ui(Function() GetType(FrmMain).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Form))
+    ''' <summary>A private field of the main window, or of the given form.</summary>
+    Public Function Field(ByVal name As String, Optional ByVal owner As Form = Nothing) As Object
+        owner = If(owner, Form)
+        Return Ui(Function() owner.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(owner))
     End Function
 
     Public Sub SetField(ByVal name As String, ByVal value As Object)
