@@ -6,8 +6,9 @@
 Public Class ModalForm
     Inherits System.Windows.Forms.Form
 
-    Protected Overrides Sub OnFormClosed(e As FormClosedEventArgs)
-        MyBase.OnFormClosed(e)
-        If Modal Then BeginInvoke(New MethodInvoker(AddressOf Dispose))
-    End Sub
+    ''' <summary>Shows the dialog and disposes it when ShowDialog returns, after its loop.</summary>
+    Public Shadows Function ShowDialog() As DialogResult
+        ShowDialog = MyBase.ShowDialog()
+        Dispose()
+    End Function
 End Class
