@@ -60,9 +60,7 @@ Public Class FrmEditProfile
     ''' The images read from export are released with the dialog, which frees their files.
     ''' </summary>
     Private Sub FrmEditProfile_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
-        For Each 圖片 As Image In {btn_import_nor, btn_import_over, btn_import_press, imgBtn普通, imgBtn經過, imgBtn按下, btn_close_nor, btn_close_over, btn_close_press}
-            If 圖片 IsNot Nothing Then 圖片.Dispose()
-        Next
+        釋放圖片(btn_import_nor, btn_import_over, btn_import_press, imgBtn普通, imgBtn經過, imgBtn按下, btn_close_nor, btn_close_over, btn_close_press)
     End Sub
 
     Private Sub btnExprot_Click(sender As Object, e As EventArgs)

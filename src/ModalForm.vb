@@ -11,4 +11,11 @@ Public Class ModalForm
         ShowDialog = MyBase.ShowDialog()
         Dispose()
     End Function
+
+    ''' <summary>Disposes the images that a dialog read from files, which frees the files.</summary>
+    Protected Shared Sub 釋放圖片(ByVal ParamArray 圖片() As Image)
+        For Each 一張 As Image In 圖片
+            If 一張 IsNot Nothing Then 一張.Dispose()
+        Next
+    End Sub
 End Class

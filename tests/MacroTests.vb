@@ -3,12 +3,6 @@
 Public Class MacroTests
     Inherits ProgramTest
 
-    Private Sub OwnProfile(ByVal name As String)
-        AddProfile(name)
-        Raise(Form.btn按鈕, "MouseUp", Mouse(5, 5))
-        Raise(Form.btn巨集1, "MouseUp", Mouse(5, 5))
-    End Sub
-
     <Fact>
     Public Sub Buttons_SwitchTheTableAndTheMacroNameNamesTheButton()
         Choose("Default")

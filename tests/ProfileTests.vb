@@ -362,10 +362,7 @@ Public Class ProfileTests
 
     <Fact>
     Public Sub Export_WritesTheProfileWhichAddImportsBack()
-        AddProfile("Exported")
-        ' The name box names the left button once its macro is the one edited.
-        Raise(Form.btn按鈕, "MouseUp", Mouse(5, 5))
-        Raise(Form.btn巨集1, "MouseUp", Mouse(5, 5))
+        OwnProfile("Exported")
         Ui(Sub() Form.txt巨集名稱.Text = "Exp")
         Dim path As String = Folder & "exported.profile"
         File.Delete(path)

@@ -240,6 +240,13 @@ Friend Module Program
         If Ui(Function() Form.txtProfile名稱.Text) <> name Then Choose(name)
     End Sub
 
+    ''' <summary>Adds a blank profile and edits its left button's macro.</summary>
+    Public Sub OwnProfile(ByVal name As String)
+        AddProfile(name)
+        Raise(Form.btn按鈕, "MouseUp", Mouse(5, 5))
+        Raise(Form.btn巨集1, "MouseUp", Mouse(5, 5))
+    End Sub
+
     ''' <summary>Sent frames not yet answered: the connection tests, or the others.</summary>
     Public Function Pending(ByVal connectionTests As Boolean) As Integer
         Return Ui(Function() AL待處理指令.Cast(Of my收發資料)().Count(Function(p) ((p.data(2) And &HF) = 0) = connectionTests))
