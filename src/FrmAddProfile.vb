@@ -30,13 +30,13 @@ Public Class FrmAddProfile
         TransparencyKey = BackColor
         ' Numbering starts at 2. If New_profile and New_profile(2) both exist, the proposal is
         ' New_profile(3). The loop ends at the first free number.
-        Dim tmpProfileName As Integer = 2
+        Dim 新檔名編號 As Integer = 2
         If File.Exists(Application.StartupPath & "\userProfile\New_profile.profile") Then
             Do
-                If File.Exists(Application.StartupPath & "\userProfile\New_profile(" & tmpProfileName.ToString & ").profile") Then
-                    tmpProfileName += 1
+                If File.Exists(Application.StartupPath & "\userProfile\New_profile(" & 新檔名編號.ToString & ").profile") Then
+                    新檔名編號 += 1
                 Else
-                    txtProfile名稱.Text = "New_profile(" & tmpProfileName.ToString & ")"
+                    txtProfile名稱.Text = "New_profile(" & 新檔名編號.ToString & ")"
                     Exit Do
                 End If
             Loop
@@ -47,15 +47,15 @@ Public Class FrmAddProfile
         讀取圖形檔案()
         ' Three rows fit under the "None" row, so the scroll maximum is the count minus three. For
         ' example, 5 entries give Max 2.
-        Dim 說明文字2次數 As Integer = AL頁籤列表.Count - 3
+        Dim 卷軸最大值 As Integer = AL頁籤列表.Count - 3
         滑鼠所在項目上次繪製時間 = Now
 
         ' With three or fewer entries the range is left as it was.
-        If 說明文字2次數 > 0 Then
+        If 卷軸最大值 > 0 Then
             With 卷軸
                 .value = 0
                 .min = 0
-                .Max = 說明文字2次數
+                .Max = 卷軸最大值
             End With
         End If
     End Sub
@@ -189,7 +189,7 @@ Public Class FrmAddProfile
 
         ' The label still reading "None" means no template or import was chosen.
         If txt檔名.Text = "None" Then
-            寫入檔案1(profilePath)
+            寫入空白檔案(profilePath)
         Else
             寫入檔案(profilePath)
         End If

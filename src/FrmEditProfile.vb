@@ -30,13 +30,13 @@ Public Class FrmEditProfile
         讀取圖形檔案()
         ' The scroll range is set only when there are more than three tabs. Otherwise 卷軸 keeps
         ' whatever range it already had.
-        Dim profile數量 As Integer = AL頁籤列表.Count - 3
+        Dim 卷軸最大值 As Integer = AL頁籤列表.Count - 3
         滑鼠所在項目上次繪製時間 = Now
-        If profile數量 > 0 Then
+        If 卷軸最大值 > 0 Then
             With 卷軸
                 .value = 0
                 .min = 1
-                .Max = profile數量
+                .Max = 卷軸最大值
             End With
         End If
     End Sub

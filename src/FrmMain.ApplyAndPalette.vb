@@ -93,7 +93,7 @@ Partial Public Class FrmMain
         If 開始錄製 = 1 Then
             Exit Sub
         End If
-        YYpos = 20
+        選定巨集項目 = 20
         清除巨集設定()
         錄製已達上限 = 0
         btn巨集1.Text = "  Left      / " & profile巨集名稱(0)
@@ -172,7 +172,7 @@ Partial Public Class FrmMain
         If 開始錄製 = 1 Then
             Exit Sub
         End If
-        YYpos = 20
+        選定巨集項目 = 20
         讀出檔案(目前正在使用的profile, 0)
         btn巨集1.Text = "  Left      / " & profile巨集名稱(0)
         btn巨集2.Text = "  Right   / " & profile巨集名稱(1)
@@ -407,7 +407,7 @@ Partial Public Class FrmMain
         If 開始錄製 = 1 Then
             Exit Sub
         End If
-        YYpos = 20
+        選定巨集項目 = 20
         ' Clicks within 3 s of the last accepted Apply are dropped. The timestamp is set only
         ' after the connection and profile checks pass, so a rejected attempt does not start the
         ' window.
@@ -749,7 +749,7 @@ Partial Public Class FrmMain
         ' selects row 2 + 2 = 4. X 232..247 is the scroll bar track.
         If e.X < 200 Then
 
-            行 = (e.Y \ 74) + 卷軸.value - 1
+            行 = (e.Y \ 每行高度) + 卷軸.value - 1
             If (e.Y) < 505 Then
                 If 行 < AL頁籤列表.Count Then
                     目前按下的profile位置 = 行
@@ -770,8 +770,6 @@ Partial Public Class FrmMain
 
     Private Sub PanelProfileList_MouseMove(sender As Object, e As MouseEventArgs) Handles PanelProfileList.MouseMove
 
-        ' This uses 每行高度 while MouseDown uses 74. Hover and click pick the same row only while the
-        ' two agree.
         Dim 行 As Integer = (卷軸.value - 1) + (e.Y \ 每行高度)
         If (e.X >= 232 And e.X <= 247) And 是否點選卷軸 = True Then
             卷軸移動(e.Y)

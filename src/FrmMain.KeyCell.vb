@@ -6,13 +6,13 @@ Partial Public Class FrmMain
 
         Dim i As Integer
 
-        Dim an As Integer = 0
+        Dim 處理筆數 As Integer = 0
         Try
             ' Walking backwards lets RemoveAt drop an entry without shifting the ones not yet
             ' visited. At most two entries are resent or removed per call. Entries still inside
             ' their 3-second wait are skipped and do not count.
             For i = AL待處理指令.Count - 1 To 0 Step -1
-                If an >= 2 Then Exit For
+                If 處理筆數 >= 2 Then Exit For
                 Dim x As my收發資料 = AL待處理指令(i)
                 ' An entry is resent at most three times, at least 3 seconds apart. It is dropped
                 ' on the first call after its third resend, whatever its age.
@@ -36,7 +36,7 @@ Partial Public Class FrmMain
                 Else
                     Continue For
                 End If
-                an += 1
+                處理筆數 += 1
             Next
         Catch ex As Exception
             Module1.寫入紀錄檔("Process send messages:" & ex.Message)

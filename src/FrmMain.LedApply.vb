@@ -137,7 +137,7 @@ Partial Public Class FrmMain
 
     Private Sub Pic按鈕產品照片_MouseUp(sender As Object, e As MouseEventArgs) Handles Pic按鈕產品照片.MouseUp
         Dim button As Integer = 按到哪個(e.X, e.Y)
-        YYpos = 20
+        選定巨集項目 = 20
         ' -1 (outside every button) leaves the edited position unchanged but still redraws.
         If button = 0 Then
             目前正在編輯位置 = my位置.Button1
@@ -330,7 +330,7 @@ Partial Public Class FrmMain
         'cmd 01
 
         Dim bt As my巨集
-        Dim my As my收發資料
+        Dim my收發資料1 As my收發資料
         Dim s As String = ""
         ' Every packet is 12 bytes framed by 66, 77 at the start and 77, 66 at the end.
         Dim data As Byte() = {66, 77, 16, 255, 255, 255, 0, 01, 100, 0, 77, 66}
@@ -360,10 +360,10 @@ Partial Public Class FrmMain
                 data(7) = Val(bt.repeat)
                 data(8) = Val(bt.delay) \ 256
                 data(9) = Val(bt.delay) Mod 256
-                my = New my收發資料
-                my.開始時間 = Now
-                my.是否成功 = False
-                my.重試次數 = 0
+                my收發資料1 = New my收發資料
+                my收發資料1.開始時間 = Now
+                my收發資料1.是否成功 = False
+                my收發資料1.重試次數 = 0
 
                 ' Key codes 0 and 165 mark an unused slot, sent as the template with only target
                 ' and slot filled in. From then on data is that template copy, so later packets
@@ -375,9 +375,9 @@ Partial Public Class FrmMain
 
                 End If
                 ' The queue gets its own copy because data is rewritten on the next pass.
-                my.data = data.Clone
+                my收發資料1.data = data.Clone
 
-                AL待處理指令.Add(my)
+                AL待處理指令.Add(my收發資料1)
 
 
                 Call 送出訊息(data)
@@ -401,10 +401,10 @@ Partial Public Class FrmMain
                 data(7) = Val(bt.repeat)
                 data(8) = Val(bt.delay) \ 256
                 data(9) = Val(bt.delay) Mod 256
-                my = New my收發資料
-                my.開始時間 = Now
-                my.是否成功 = False
-                my.重試次數 = 0
+                my收發資料1 = New my收發資料
+                my收發資料1.開始時間 = Now
+                my收發資料1.是否成功 = False
+                my收發資料1.重試次數 = 0
 
                 If bt.按鍵代碼 = 0 Or bt.按鍵代碼 = 165 Then
                     data = 空的訊息樣板.Clone
@@ -412,9 +412,9 @@ Partial Public Class FrmMain
                     data(3) = i * 16
 
                 End If
-                my.data = data.Clone
+                my收發資料1.data = data.Clone
 
-                AL待處理指令.Add(my)
+                AL待處理指令.Add(my收發資料1)
 
                 Call 送出訊息(data)
 
@@ -438,10 +438,10 @@ Partial Public Class FrmMain
                 data(7) = Val(bt.repeat)
                 data(8) = Val(bt.delay) \ 256
                 data(9) = Val(bt.delay) Mod 256
-                my = New my收發資料
-                my.開始時間 = Now
-                my.是否成功 = False
-                my.重試次數 = 0
+                my收發資料1 = New my收發資料
+                my收發資料1.開始時間 = Now
+                my收發資料1.是否成功 = False
+                my收發資料1.重試次數 = 0
 
 
                 If bt.按鍵代碼 = 0 Or bt.按鍵代碼 = 165 Then
@@ -450,9 +450,9 @@ Partial Public Class FrmMain
                     data(3) = i * 16
 
                 End If
-                my.data = data.Clone
+                my收發資料1.data = data.Clone
 
-                AL待處理指令.Add(my)
+                AL待處理指令.Add(my收發資料1)
 
 
                 Call 送出訊息(data)
@@ -480,13 +480,13 @@ Partial Public Class FrmMain
             out(9) = profileLED內容(6)
 
 
-            my = New my收發資料
+            my收發資料1 = New my收發資料
 
-            my.data = out
-            my.開始時間 = Now
-            my.是否成功 = False
-            my.重試次數 = 0
-            AL待處理指令.Add(my)
+            my收發資料1.data = out
+            my收發資料1.開始時間 = Now
+            my收發資料1.是否成功 = False
+            my收發資料1.重試次數 = 0
+            AL待處理指令.Add(my收發資料1)
             Call 送出訊息(out)
 
 
@@ -693,7 +693,7 @@ Partial Public Class FrmMain
             寫入紀錄檔("initialization :load profile list")
             Call 繪製profile列表()
             寫入紀錄檔("initialization :draw profile list")
-            YYpos = 20
+            選定巨集項目 = 20
 
             ' Relies on the connection test above having set Link_status_msg.
             If Link_status_msg.Visible = False Then

@@ -344,7 +344,7 @@ Partial Public Class FrmMain
 
         btnExport.Image = btn_export_nor
         btnExport.Refresh()
-        YYpos = 20
+        選定巨集項目 = 20
 
         Dim SaveFileDialog2 As New SaveFileDialog()
         SaveFileDialog2.CreatePrompt = True
@@ -396,7 +396,7 @@ Partial Public Class FrmMain
         Dim i As Integer = e.Y \ 27
         If i < 0 Then i = 0
         If i > 9 Then i = 9
-        Ypos = i
+        上次滑鼠所在巨集項目 = i
 
         滑鼠所在巨集項目 = i
         If 目前正在編輯位置 = my位置.Button1 Then
@@ -551,7 +551,7 @@ Partial Public Class FrmMain
             Exit Sub
         End If
 
-        ' j is the row top plus 3, the same offset as the frames at YYpos * 27 + 3. For example,
+        ' j is the row top plus 3, the same offset as the frames at 選定巨集項目 * 27 + 3. For example,
         ' row 2 places the box at 57 px.
         txt輸入框.Location = New Point(pic巨集輸入.Left + k, pic巨集輸入.Top + j)
         ' The tag holds "row,column" with a 1-based column, e.g. "2,3" for the duration of the
@@ -576,8 +576,8 @@ Partial Public Class FrmMain
         txt輸入框.SelectionLength = txt輸入框.Text.Length
         txt輸入框.Focus()
 
-        ' The row last tracked by MouseMove in Ypos becomes the focused row that 繪製巨集內容 frames.
-        YYpos = Ypos
+        ' The row that MouseMove tracked last becomes the focused row that 繪製巨集內容 frames.
+        選定巨集項目 = 上次滑鼠所在巨集項目
 
         Dim ii As Integer = e.Y \ 27
         If ii < 0 Then ii = 0
@@ -683,16 +683,16 @@ Partial Public Class FrmMain
         G巨集內容.DrawImage(img_macro_bg1, 0, 0, pic巨集輸入.Width, pic巨集輸入.Height)
         ' Draw order: background first, then the focused row with its input frames and delete
         ' icon, then each row's hover image and text on top.
-        G巨集內容.DrawImage(img_macro_focus, 0, (YYpos * Yh), pic巨集輸入.Width, Yh)
+        G巨集內容.DrawImage(img_macro_focus, 0, (選定巨集項目 * Yh), pic巨集輸入.Width, Yh)
 
         '畫 輸入方塊邊緣
-        繪製圓角矩形(G巨集內容, 13, YYpos * Yh + 3, 43, 20)
-        繪製圓角矩形(G巨集內容, 68, YYpos * Yh + 3, 125, 20)
-        繪製圓角矩形(G巨集內容, 205, YYpos * Yh + 3, 70, 20)
-        繪製圓角矩形(G巨集內容, 286, YYpos * Yh + 3, 70, 20)
-        繪製圓角矩形(G巨集內容, 367, YYpos * Yh + 3, 70, 20)
+        繪製圓角矩形(G巨集內容, 13, 選定巨集項目 * Yh + 3, 43, 20)
+        繪製圓角矩形(G巨集內容, 68, 選定巨集項目 * Yh + 3, 125, 20)
+        繪製圓角矩形(G巨集內容, 205, 選定巨集項目 * Yh + 3, 70, 20)
+        繪製圓角矩形(G巨集內容, 286, 選定巨集項目 * Yh + 3, 70, 20)
+        繪製圓角矩形(G巨集內容, 367, 選定巨集項目 * Yh + 3, 70, 20)
 
-        G巨集內容.DrawImage(img_ic_delete, 440, YYpos * Yh + 5, 16, 16)
+        G巨集內容.DrawImage(img_ic_delete, 440, 選定巨集項目 * Yh + 5, 16, 16)
 
         ' The notice sits in the eleventh row slot, below the ten editable rows.
         If 錄製已達上限 = 1 Then G巨集內容.DrawString("Limit reached", big, RC, 196, 10 * Yh + 5)

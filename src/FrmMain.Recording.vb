@@ -50,12 +50,12 @@ Partial Public Class FrmMain
     Private Sub PanelProfileList_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PanelProfileList.MouseUp
         是否點選卷軸 = False
         目前按下的profile位置 = -1
-        YYpos = 20
+        選定巨集項目 = 20
         Dim 目前滑鼠所在item As Integer
 
         If e.X < 200 Then
             '滑鼠在第一行
-            目前滑鼠所在item = e.Y \ 74 + 卷軸.value - 1
+            目前滑鼠所在item = e.Y \ 每行高度 + 卷軸.value - 1
             '滑鼠位於新增按鈕，則開啟新增profile視窗
             If e.Y >= 525 And e.Y <= 588 Then
                 Dim FrmAddProfile As New FrmAddProfile
@@ -319,14 +319,14 @@ Partial Public Class FrmMain
             Exit Sub
         End If
         上次按下時間1事件 = False
-        BB1 = 0
+        按下次數1 = 0
         上次按下時間2事件 = False
-        BB2 = 0
+        按下次數2 = 0
         上次按下時間3事件 = False
-        BB3 = 0
+        按下次數3 = 0
         上次跳開時間事件 = False
-        AA = 0
-        CC = 0
+        錄製項目 = 0
+        錄製步驟 = 0
         If 開始錄製 = 0 Then
             If 錄製已達上限 = 1 Then Exit Sub
             開始錄製 = 1
@@ -383,17 +383,17 @@ Partial Public Class FrmMain
             PopErrorForm.ShowDialog()
             Msg = ""
             上次按下時間1事件 = False
-            BB1 = 0
+            按下次數1 = 0
             上次按下時間2事件 = False
-            BB2 = 0
+            按下次數2 = 0
             上次按下時間3事件 = False
-            BB3 = 0
+            按下次數3 = 0
             '離開就把錄製輸入設定不可見
             InputDetect.Visible = False
             'Label指定焦點到TextBox1
             TextBox1.Focus()
-            AA = 0
-            CC = 0
+            錄製項目 = 0
+            錄製步驟 = 0
             開始錄製 = 0
             btn巨集錄製.Image = imgBtn錄製普通
             Timer3.Enabled = False
@@ -405,90 +405,90 @@ Partial Public Class FrmMain
 
 
         If 目前正在編輯位置 = my位置.Button1 Then
-            new巨集 = profileButton1內容(AA)
+            new巨集 = profileButton1內容(錄製項目)
 
             取得按鍵(e, Str鍵位, 鍵位代號)
-            更新某一步驟(new巨集, 1, CStr(CC + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
+            更新某一步驟(new巨集, 1, CStr(錄製步驟 + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 2, InputDetect.Text, Str鍵位, 鍵位代號)
             更新某一步驟(new巨集, 3, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 4, "1", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 5, "0", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-            profileButton1內容(AA) = new巨集
-            AA += 1
-            CC += 1
+            profileButton1內容(錄製項目) = new巨集
+            錄製項目 += 1
+            錄製步驟 += 1
             ' If a second or third overlapping key was pressed, the next release gives back the
             ' step number, so chord members share one number. For example, press A, press B,
             ' release B, release A: both entries are numbered 1.
             If e2Flag = True Then
-                CC -= 1
+                錄製步驟 -= 1
                 e2Flag = False
             ElseIf e3Flag = True Then
-                CC -= 1
+                錄製步驟 -= 1
                 e3Flag = False
             End If
         ElseIf 目前正在編輯位置 = my位置.Button2 Then
-            new巨集 = profileButton2內容(AA)
+            new巨集 = profileButton2內容(錄製項目)
             取得按鍵(e, Str鍵位, 鍵位代號)
-            更新某一步驟(new巨集, 1, CStr(CC + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
+            更新某一步驟(new巨集, 1, CStr(錄製步驟 + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 2, InputDetect.Text, Str鍵位, 鍵位代號)
             更新某一步驟(new巨集, 3, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 4, "1", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 5, "0", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-            profileButton2內容(AA) = new巨集
-            AA += 1
-            CC += 1
+            profileButton2內容(錄製項目) = new巨集
+            錄製項目 += 1
+            錄製步驟 += 1
             If e2Flag = True Then
-                CC -= 1
+                錄製步驟 -= 1
                 e2Flag = False
             ElseIf e3Flag = True Then
-                CC -= 1
+                錄製步驟 -= 1
                 e3Flag = False
             End If
         ElseIf 目前正在編輯位置 = my位置.Button3 Then
-            new巨集 = profileButton3內容(AA)
+            new巨集 = profileButton3內容(錄製項目)
             取得按鍵(e, Str鍵位, 鍵位代號)
-            更新某一步驟(new巨集, 1, CStr(CC + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
+            更新某一步驟(new巨集, 1, CStr(錄製步驟 + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 2, InputDetect.Text, Str鍵位, 鍵位代號)
             更新某一步驟(new巨集, 3, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 4, "1", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 5, "0", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-            profileButton3內容(AA) = new巨集
-            AA += 1
-            CC += 1
+            profileButton3內容(錄製項目) = new巨集
+            錄製項目 += 1
+            錄製步驟 += 1
             If e2Flag = True Then
-                CC -= 1
+                錄製步驟 -= 1
                 e2Flag = False
             ElseIf e3Flag = True Then
-                CC -= 1
+                錄製步驟 -= 1
                 e3Flag = False
             End If
         End If
         '再輸入單顆按鍵來
         InputDetect.Visible = True
-        ' AA is the slot index, so after ten entries (slots 0 to 9) recording stops and 錄製已達上限
+        ' 錄製項目 is the slot index, so after ten entries (slots 0 to 9) recording stops and 錄製已達上限
         ' blocks further recording until another profile is picked.
-        If AA > 9 Then
+        If 錄製項目 > 9 Then
             上次按下時間1事件 = False
-            BB1 = 0
+            按下次數1 = 0
             上次按下時間2事件 = False
-            BB2 = 0
+            按下次數2 = 0
             上次按下時間3事件 = False
-            BB3 = 0
+            按下次數3 = 0
             '離開就把錄製輸入設定不可見
             InputDetect.Visible = False
             'Label指定焦點到TextBox1
             TextBox1.Focus()
-            AA = 0
-            CC = 0
+            錄製項目 = 0
+            錄製步驟 = 0
             開始錄製 = 0
             btn巨集錄製.Image = imgBtn錄製普通
             錄製已達上限 = 1
             btnlock()
         End If
 
-        If 上次按下時間1事件 = False Then BB1 = 0
-        If 上次按下時間2事件 = False Then BB2 = 0
-        If 上次按下時間3事件 = False Then BB3 = 0
+        If 上次按下時間1事件 = False Then 按下次數1 = 0
+        If 上次按下時間2事件 = False Then 按下次數2 = 0
+        If 上次按下時間3事件 = False Then 按下次數3 = 0
         '更新原始profile檔到使用者資料夾
         Dim 檔案路徑 As String = Application.StartupPath & "\userProfile\" & txtProfile名稱.Text & ".profile"
         寫入檔案(檔案路徑)
@@ -518,36 +518,36 @@ Partial Public Class FrmMain
             e3Flag = True
         End If
         If 上次按下時間1事件 = True Then
-            ' Auto-repeat sends KeyDown again while a key is held. Only the first KeyDown (BB = 1)
+            ' Auto-repeat sends KeyDown again while a key is held. Only the first KeyDown (按下次數 = 1)
             ' stamps the press time, so the hold time runs from the real press.
-            BB1 += 1
-            If BB1 = 1 Then 上次按下時間1 = Now
+            按下次數1 += 1
+            If 按下次數1 = 1 Then 上次按下時間1 = Now
         End If
         If 上次按下時間2事件 = True Then
-            BB2 += 1
-            If BB2 = 1 Then 上次按下時間2 = Now
+            按下次數2 += 1
+            If 按下次數2 = 1 Then 上次按下時間2 = Now
         End If
         If 上次按下時間3事件 = True Then
-            BB3 += 1
-            If BB3 = 1 Then 上次按下時間3 = Now
+            按下次數3 += 1
+            If 按下次數3 = 1 Then 上次按下時間3 = Now
         End If
         Dim 反應時間 As TimeSpan
         ' Only the first press after a release gets here. It writes the gap since that release
-        ' into field 5 of the previous entry (AA - 1), replacing the "0" placeholder.
+        ' into field 5 of the previous entry (錄製項目 - 1), replacing the "0" placeholder.
         If 上次跳開時間事件 Then
             反應時間 = Now.Subtract(上次跳開時間)
             If 目前正在編輯位置 = my位置.Button1 Then
-                new巨集 = profileButton1內容(AA - 1)
+                new巨集 = profileButton1內容(錄製項目 - 1)
                 更新某一步驟(new巨集, 5, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-                profileButton1內容(AA - 1) = new巨集
+                profileButton1內容(錄製項目 - 1) = new巨集
             ElseIf 目前正在編輯位置 = my位置.Button2 Then
-                new巨集 = profileButton2內容(AA - 1)
+                new巨集 = profileButton2內容(錄製項目 - 1)
                 更新某一步驟(new巨集, 5, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-                profileButton2內容(AA - 1) = new巨集
+                profileButton2內容(錄製項目 - 1) = new巨集
             ElseIf 目前正在編輯位置 = my位置.Button3 Then
-                new巨集 = profileButton3內容(AA - 1)
+                new巨集 = profileButton3內容(錄製項目 - 1)
                 更新某一步驟(new巨集, 5, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-                profileButton3內容(AA - 1) = new巨集
+                profileButton3內容(錄製項目 - 1) = new巨集
             End If
         End If
         上次跳開時間事件 = False
@@ -560,17 +560,17 @@ Partial Public Class FrmMain
         If 上次跳開時間事件 Then
             反應時間 = Now.Subtract(上次跳開時間)
             If 目前正在編輯位置 = my位置.Button1 Then
-                new巨集 = profileButton1內容(AA - 1)
+                new巨集 = profileButton1內容(錄製項目 - 1)
                 更新某一步驟(new巨集, 5, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-                profileButton1內容(AA - 1) = new巨集
+                profileButton1內容(錄製項目 - 1) = new巨集
             ElseIf 目前正在編輯位置 = my位置.Button2 Then
-                new巨集 = profileButton2內容(AA - 1)
+                new巨集 = profileButton2內容(錄製項目 - 1)
                 更新某一步驟(new巨集, 5, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-                profileButton2內容(AA - 1) = new巨集
+                profileButton2內容(錄製項目 - 1) = new巨集
             ElseIf 目前正在編輯位置 = my位置.Button3 Then
-                new巨集 = profileButton3內容(AA - 1)
+                new巨集 = profileButton3內容(錄製項目 - 1)
                 更新某一步驟(new巨集, 5, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-                profileButton3內容(AA - 1) = new巨集
+                profileButton3內容(錄製項目 - 1) = new巨集
             End If
         End If
         上次跳開時間事件 = False
@@ -597,46 +597,46 @@ Partial Public Class FrmMain
         End If
         鍵位代號 = 轉換滑鼠鍵(e.Button)
         If 目前正在編輯位置 = my位置.Button1 Then
-            new巨集 = profileButton1內容(AA)
-            更新某一步驟(new巨集, 1, CStr(CC + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
+            new巨集 = profileButton1內容(錄製項目)
+            更新某一步驟(new巨集, 1, CStr(錄製步驟 + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 2, InputDetect.Text, Str鍵位, 鍵位代號)
             更新某一步驟(new巨集, 3, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 4, "1", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 5, "0", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-            profileButton1內容(AA) = new巨集
-            AA += 1
-            CC += 1
+            profileButton1內容(錄製項目) = new巨集
+            錄製項目 += 1
+            錄製步驟 += 1
         ElseIf 目前正在編輯位置 = my位置.Button2 Then
-            new巨集 = profileButton2內容(AA)
-            更新某一步驟(new巨集, 1, CStr(CC + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
+            new巨集 = profileButton2內容(錄製項目)
+            更新某一步驟(new巨集, 1, CStr(錄製步驟 + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 2, InputDetect.Text, Str鍵位, 鍵位代號)
             更新某一步驟(new巨集, 3, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 4, "1", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 5, "0", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-            profileButton2內容(AA) = new巨集
-            AA += 1
-            CC += 1
+            profileButton2內容(錄製項目) = new巨集
+            錄製項目 += 1
+            錄製步驟 += 1
         ElseIf 目前正在編輯位置 = my位置.Button3 Then
-            new巨集 = profileButton3內容(AA)
-            更新某一步驟(new巨集, 1, CStr(CC + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
+            new巨集 = profileButton3內容(錄製項目)
+            更新某一步驟(new巨集, 1, CStr(錄製步驟 + 1), "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 2, InputDetect.Text, Str鍵位, 鍵位代號)
             更新某一步驟(new巨集, 3, 反應時間.TotalMilliseconds.ToString, "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 4, "1", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
             更新某一步驟(new巨集, 5, "0", "", my按鍵定義.KEYBOARD_ERROR_ROLLOVER)
-            profileButton3內容(AA) = new巨集
-            AA += 1
-            CC += 1
+            profileButton3內容(錄製項目) = new巨集
+            錄製項目 += 1
+            錄製步驟 += 1
         End If
 
         InputDetect.Visible = True
 
-        If AA > 9 Then
+        If 錄製項目 > 9 Then
             '離開就把錄製輸入設定不可見
             InputDetect.Visible = False
             'Label指定焦點到TextBox1
             TextBox1.Focus()
-            AA = 0
-            CC = 0
+            錄製項目 = 0
+            錄製步驟 = 0
             開始錄製 = 0
             btn巨集錄製.Image = imgBtn錄製普通
             錄製已達上限 = 1

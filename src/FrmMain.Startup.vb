@@ -26,16 +26,16 @@ Partial Public Class FrmMain
         滑鼠所在項目1 = 0
         目前按下的profile位置 = -1
         滑鼠所在巨集項目 = -1
-        AA = 0
-        CC = 0
+        錄製項目 = 0
+        錄製步驟 = 0
         上次按下時間1事件 = False
-        BB1 = 0
+        按下次數1 = 0
         上次按下時間2事件 = False
-        BB2 = 0
+        按下次數2 = 0
         上次按下時間3事件 = False
-        BB3 = 0
+        按下次數3 = 0
         上次按下時間4事件 = False
-        BB4 = 0
+        按下次數4 = 0
         上次跳開時間事件 = False
         e2Flag = False
         e3Flag = False
@@ -80,7 +80,6 @@ Partial Public Class FrmMain
                     btn1.Refresh()
                 ElseIf TypeOf obj Is Panel Then
                     Dim pan As Panel = obj
-                    Dim name As String = pan.Name
 
                     pan.Update()
                     pan.Refresh()
@@ -257,7 +256,7 @@ Partial Public Class FrmMain
         ' overwritten.
         If File.Exists(profile位置) Then
         Else
-            寫入檔案2(profile位置)
+            寫入預設檔案(profile位置)
         End If
 
         Try
@@ -365,7 +364,7 @@ Partial Public Class FrmMain
             Call 繪製按鈕區域(0, 4, False)
             profileLED內容(4) = 50
             profileLED內容(5) = 50
-            YYpos = 20
+            選定巨集項目 = 20
             ' Link_status_msg is hidden only when the port opened, so the first profile name is
             ' shown only while connected.
             If Not Link_status_msg.Visible Then

@@ -211,28 +211,28 @@ Partial Public Class FrmMain
         Liberator4_profile.Visible = False
         combobox_list_hover.Visible = False
 
-        YYpos = 20
+        選定巨集項目 = 20
 
-        Dim exeTempName As String
+        Dim 機台profile名稱 As String
 
         ' Any value other than 1 to 3 falls through to device 4.
         If 機台 = 1 Then
-            exeTempName = 機台.ToString + "P " + Liberator1_profile.Text
+            機台profile名稱 = 機台.ToString + "P " + Liberator1_profile.Text
             Liberator0.ForeColor = Color.FromArgb(145, 0, 255)
         ElseIf 機台 = 2 Then
-            exeTempName = 機台.ToString + "P " + Liberator2_profile.Text
+            機台profile名稱 = 機台.ToString + "P " + Liberator2_profile.Text
             Liberator0.ForeColor = Color.FromArgb(72, 182, 255)
         ElseIf 機台 = 3 Then
-            exeTempName = 機台.ToString + "P " + Liberator3_profile.Text
+            機台profile名稱 = 機台.ToString + "P " + Liberator3_profile.Text
             Liberator0.ForeColor = Color.FromArgb(10, 100, 255)
         Else
-            exeTempName = 機台.ToString + "P " + Liberator4_profile.Text
+            機台profile名稱 = 機台.ToString + "P " + Liberator4_profile.Text
             Liberator0.ForeColor = Color.FromArgb(157, 241, 61)
         End If
 
         ' The name is built as the device number, "P" and a space, e.g. "2P Gaming", so three
         ' characters or fewer means the row had no profile name and nothing is loaded.
-        If exeTempName.Length <= 3 Then 寫入紀錄檔("load profile setting error!! : " + exeTempName) : Exit Sub
+        If 機台profile名稱.Length <= 3 Then 寫入紀錄檔("load profile setting error!! : " + 機台profile名稱) : Exit Sub
 
         ' The current device switches here, before the file is checked, so it stays switched even
         ' when loading fails below.
@@ -240,7 +240,7 @@ Partial Public Class FrmMain
             目前第幾台設備 = 機台
             ' Drops the three-character prefix: "2P Gaming" becomes "Gaming", the file name used
             ' below.
-            exeTempName = exeTempName.Substring(3)
+            機台profile名稱 = 機台profile名稱.Substring(3)
         Catch ex As Exception
             txtErrorMessage.Text = "select error"
             寫入紀錄檔("load profile selectedindex! : " + ex.Message)
@@ -250,7 +250,7 @@ Partial Public Class FrmMain
         '裡面會顯示幾號機台跟它的profile名稱
         Liberator0.BackColor = Color.FromArgb(28, 30, 35)
         Liberator0.Visible = True
-        Liberator0_profile.Text = exeTempName
+        Liberator0_profile.Text = 機台profile名稱
         Liberator0_profile.BackColor = Color.FromArgb(28, 30, 35)
         Liberator0_profile.Visible = True
         Liberator1.ForeColor = Color.FromArgb(145, 0, 255)
@@ -261,7 +261,7 @@ Partial Public Class FrmMain
         Liberator2_profile.ForeColor = Color.FromArgb(180, 168, 198)
         Liberator3_profile.ForeColor = Color.FromArgb(180, 168, 198)
         Liberator4_profile.ForeColor = Color.FromArgb(180, 168, 198)
-        path = Application.StartupPath + "\userProfile\" + exeTempName + ".profile" '把profile存放目錄寫死
+        path = Application.StartupPath + "\userProfile\" + 機台profile名稱 + ".profile" '把profile存放目錄寫死
 
         ' By this point the header already shows the new device and profile name, even when the
         ' file is missing.
@@ -271,7 +271,7 @@ Partial Public Class FrmMain
         Else
             Try 'read profile
                 讀出檔案(path, 0) ' eventargumemt 0 is for clear form data ,adding item does not requires it
-                txtProfile名稱.Text = exeTempName
+                txtProfile名稱.Text = 機台profile名稱
                 btn巨集1.Text = "  Left      / " + profile巨集名稱(0)
                 btn巨集2.Text = "  Right   / " + profile巨集名稱(1)
                 btn巨集3.Text = "  Middle/ " + profile巨集名稱(2)
@@ -318,9 +318,7 @@ Partial Public Class FrmMain
             If String.Compare(txtProfile名稱.Text, "Default") = 0 Then
                 ' Only for the profile named exactly "Default": the colour picker is cleared to a
                 ' fixed light blue and the product image is redrawn at 380 by 495.
-                Dim my可愛顏色 As Color
-                my可愛顏色 = Color.FromArgb(104, 220, 255)
-                G挑選顏色.Clear(my可愛顏色)
+                G挑選顏色.Clear(Color.FromArgb(104, 220, 255))
                 G挑選顏色.DrawImage(img_liberator_light_color, 0, 0, 380, 495)
                 Pic光線產品照片.Image = BMP挑選顏色
             End If
@@ -632,14 +630,14 @@ Partial Public Class FrmMain
             Dim pos As Integer
             ' Rows are 74 pixels high: Y 160 with the scroll bar at 1 gives 160 \ 74 + 1 - 1 = 2,
             ' the third row.
-            pos = e.Y \ 74 + 卷軸.value - 1 '在[數]第幾行
+            pos = e.Y \ 每行高度 + 卷軸.value - 1 '在[數]第幾行
             If 卷軸.value = 1 Then
                 ' The row count is checked only when the scroll bar is at 1.
                 If pos + 1 > AL頁籤列表.Count Then Exit Sub ' 如果在[list裡面]不會超過的 直接離開
             End If
             ' The editor is placed 18 pixels below the top of the clicked row: row 2 gives 2 * 74
             ' + 18 = 166.
-            Profile_rename.Location = New Point(PanelProfileList.Left + 40, (e.Y \ 74) * 74 + 18)
+            Profile_rename.Location = New Point(PanelProfileList.Left + 40, (e.Y \ 每行高度) * 每行高度 + 18)
             Profile_rename.Visible = True
             Profile_rename.Focus()
             讀取profile列表()

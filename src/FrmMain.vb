@@ -171,23 +171,23 @@ Partial Public Class FrmMain
     Private btn_fresh_press As Drawing.Image
     Private img_ic_delete As Drawing.Image
     Private pop_up_apply As Drawing.Image
-    Private AA As Integer
-    Private CC As Integer
+    Private 錄製項目 As Integer
+    Private 錄製步驟 As Integer
     ''' <summary>
     ''' Each of these lines declares four fields. The KeyEventArgs fields keep a reference to a past
     ''' key event, and setting Handled on one after its handler has returned has no effect on that
     ''' event. Int16 holds only -32768 to 32767, and VB checks integer overflow by default, so going
     ''' past that range throws OverflowException.
     ''' </summary>
-    Private 上次按下時間1 As Date, 上次按下時間1事件 As Boolean, e1 As KeyEventArgs, BB1 As Int16
-    Private 上次按下時間2 As Date, 上次按下時間2事件 As Boolean, e2 As KeyEventArgs, BB2 As Int16
-    Private 上次按下時間3 As Date, 上次按下時間3事件 As Boolean, e3 As KeyEventArgs, BB3 As Int16
-    Private 上次按下時間4 As Date, 上次按下時間4事件 As Boolean, e4 As KeyEventArgs, BB4 As Int16
+    Private 上次按下時間1 As Date, 上次按下時間1事件 As Boolean, e1 As KeyEventArgs, 按下次數1 As Int16
+    Private 上次按下時間2 As Date, 上次按下時間2事件 As Boolean, e2 As KeyEventArgs, 按下次數2 As Int16
+    Private 上次按下時間3 As Date, 上次按下時間3事件 As Boolean, e3 As KeyEventArgs, 按下次數3 As Int16
+    Private 上次按下時間4 As Date, 上次按下時間4事件 As Boolean, e4 As KeyEventArgs, 按下次數4 As Int16
     Private 上次跳開時間 As Date, 上次跳開時間事件 As Boolean, e2Flag As Boolean, e3Flag As Boolean
     Private 對話方塊標題 As String
     Private 開始錄製 As Integer
-    Private Ypos As Integer
-    Private YYpos As Integer
+    Private 上次滑鼠所在巨集項目 As Integer
+    Private 選定巨集項目 As Integer
     Private 錄製已達上限 As Integer
     ''' <summary>
     ''' This field is Public, so code outside this form can read and overwrite it.

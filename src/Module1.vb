@@ -553,7 +553,7 @@ Module Module1
     ''' Writes the blank starter profile: names Macro1 to Macro3 and every step with empty fields,
     ''' which 讀出檔案 loads as code 0.
     ''' </summary>
-    Public Sub 寫入檔案1(ByVal 檔名 As String)
+    Public Sub 寫入空白檔案(ByVal 檔名 As String)
         'write out initial content
         Dim i As Integer
         Dim Str As String
@@ -630,7 +630,7 @@ Module Module1
     ''' Writes a starter profile in which step 1 of each button sends its own mouse button and steps
     ''' 2 to 10 are blank.
     ''' </summary>
-    Public Sub 寫入檔案2(ByVal 檔名 As String)
+    Public Sub 寫入預設檔案(ByVal 檔名 As String)
         'write out initial content
         Dim i As Integer
         Dim Str As String
