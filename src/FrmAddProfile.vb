@@ -282,14 +282,14 @@ Public Class FrmAddProfile
     Private Sub ScrollBar_MouseWheel(sender As Object, e As MouseEventArgs) Handles ScrollBar.MouseWheel, PictureBox1.MouseWheel, _
         pop_combobox_list_hover.MouseWheel, Label8.MouseWheel, Label7.MouseWheel, Label6.MouseWheel, Label5.MouseWheel
 
-        Dim MyProfile() As String = IO.Directory.GetFiles(Application.StartupPath & "\userProfile\")
+        Dim files() As String = IO.Directory.GetFiles(Application.StartupPath & "\userProfile\")
         If e.Delta > 0 Then
             卷軸.value -= 1
             If 卷軸.value < 0 Then
                 卷軸.value = 0
             End If
         ElseIf e.Delta < 0 Then
-            If MyProfile.Length > 3 Then
+            If files.Length > 3 Then
                 卷軸.value += 1
                 If 卷軸.value > 卷軸.Max Then
                     卷軸.value = 卷軸.Max
@@ -324,7 +324,7 @@ Public Class FrmAddProfile
 
 
     Private Sub PictureBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseDown
-        Dim MyProfile() As String = IO.Directory.GetFiles(Application.StartupPath & "\userProfile\")
+        Dim files() As String = IO.Directory.GetFiles(Application.StartupPath & "\userProfile\")
         ' PictureBox1 starts at form y 135. Adding that puts the click in the same coordinates as
         ' the thumb's Y. A click above the thumb pages up one entry, a click below pages down.
         If e.Y + 135 < ScrollBar.Location.Y Then
@@ -333,7 +333,7 @@ Public Class FrmAddProfile
                 卷軸.value = 0
             End If
         ElseIf e.Y + 135 > ScrollBar.Location.Y Then
-            If (MyProfile.Length - 1) > 3 Then
+            If (files.Length - 1) > 3 Then
                 卷軸.value += 1
                 If 卷軸.value > 卷軸.Max Then
                     卷軸.value = 卷軸.Max
@@ -390,12 +390,12 @@ Public Class FrmAddProfile
     ''' Toggles the drop-down. comboboxflag is 1 while open and 0 while closed.
     ''' </summary>
     Private Sub btnTemplate_MouseUp(sender As Object, e As MouseEventArgs) Handles btnTemplate.MouseUp, txt檔名.MouseUp
-        Dim MyProfile() As String = IO.Directory.GetFiles(Application.StartupPath & "\userProfile\")
+        Dim files() As String = IO.Directory.GetFiles(Application.StartupPath & "\userProfile\")
 
         '樣板清單combobox
         If comboboxflag = 0 Then
             comboboxflag = 1
-            If MyProfile.Length > 3 Then
+            If files.Length > 3 Then
                 ScrollBar.Visible = True
             End If
             PictureBox1.Visible = True
@@ -403,14 +403,14 @@ Public Class FrmAddProfile
             ' Height is a 30 px header plus 30 px per row, with "None" as a row. One file gives
             ' 90, two give 120, and more give 150 (four rows). With no files only Label5 shows and
             ' the height is left as it was.
-            If MyProfile.Length = 1 Then
+            If files.Length = 1 Then
                 Label6.Visible = True
                 PictureBox1.Height = 90
-            ElseIf MyProfile.Length = 2 Then
+            ElseIf files.Length = 2 Then
                 Label6.Visible = True
                 Label7.Visible = True
                 PictureBox1.Height = 120
-            ElseIf MyProfile.Length > 2 Then
+            ElseIf files.Length > 2 Then
                 Label6.Visible = True
                 Label7.Visible = True
                 Label8.Visible = True
@@ -441,55 +441,55 @@ Public Class FrmAddProfile
     ''' shows files 1 to 4.
     ''' </summary>
     Private Sub 列出所有樣板()
-        Dim MyProfile() As String = IO.Directory.GetFiles(Application.StartupPath & "\userProfile\")
+        Dim files() As String = IO.Directory.GetFiles(Application.StartupPath & "\userProfile\")
 
         Dim i As Integer
         If 卷軸.value = 0 Then
             ' i is still 0 here, so the extension test looks at the first file only. A row whose
             ' file lacks the .profile extension keeps its previous text.
-            If MyProfile.Length < 3 Then
-                Select Case MyProfile.Length
+            If files.Length < 3 Then
+                Select Case files.Length
                     Case 1
-                        If IO.Path.GetExtension(MyProfile(i)).ToLower = ".profile" Then
+                        If IO.Path.GetExtension(files(i)).ToLower = ".profile" Then
                             Label5.Text = "None"
                             Label5.ForeColor = Color.FromArgb(130, 130, 130)
-                            Label6.Text = IO.Path.GetFileNameWithoutExtension(MyProfile(0))
+                            Label6.Text = IO.Path.GetFileNameWithoutExtension(files(0))
                         End If
                     Case 2
-                        If IO.Path.GetExtension(MyProfile(i)).ToLower = ".profile" Then
+                        If IO.Path.GetExtension(files(i)).ToLower = ".profile" Then
                             Label5.Text = "None"
                             Label5.ForeColor = Color.FromArgb(130, 130, 130)
-                            Label6.Text = IO.Path.GetFileNameWithoutExtension(MyProfile(0))
-                            Label7.Text = IO.Path.GetFileNameWithoutExtension(MyProfile(1))
+                            Label6.Text = IO.Path.GetFileNameWithoutExtension(files(0))
+                            Label7.Text = IO.Path.GetFileNameWithoutExtension(files(1))
                         End If
                 End Select
             Else
                 For i = 0 To 2
-                    If IO.Path.GetExtension(MyProfile(i)).ToLower = ".profile" Then
+                    If IO.Path.GetExtension(files(i)).ToLower = ".profile" Then
                         Label5.Text = "None"
                         Label5.ForeColor = Color.FromArgb(130, 130, 130)
                         If i = 0 Then
-                            Label6.Text = IO.Path.GetFileNameWithoutExtension(MyProfile(i + 卷軸.value))
+                            Label6.Text = IO.Path.GetFileNameWithoutExtension(files(i + 卷軸.value))
                         ElseIf i = 1 Then
-                            Label7.Text = IO.Path.GetFileNameWithoutExtension(MyProfile(i + 卷軸.value))
+                            Label7.Text = IO.Path.GetFileNameWithoutExtension(files(i + 卷軸.value))
                         Else
-                            Label8.Text = IO.Path.GetFileNameWithoutExtension(MyProfile(i + 卷軸.value))
+                            Label8.Text = IO.Path.GetFileNameWithoutExtension(files(i + 卷軸.value))
                         End If
                     End If
                 Next
             End If
         Else
             For i = 0 To 3
-                If IO.Path.GetExtension(MyProfile(i + 卷軸.value - 1)).ToLower = ".profile" Then
+                If IO.Path.GetExtension(files(i + 卷軸.value - 1)).ToLower = ".profile" Then
                     If i = 0 Then
-                        Label5.Text = IO.Path.GetFileNameWithoutExtension(MyProfile(i + 卷軸.value - 1))
+                        Label5.Text = IO.Path.GetFileNameWithoutExtension(files(i + 卷軸.value - 1))
                         Label5.ForeColor = Color.White
                     ElseIf i = 1 Then
-                        Label6.Text = IO.Path.GetFileNameWithoutExtension(MyProfile(i + 卷軸.value - 1))
+                        Label6.Text = IO.Path.GetFileNameWithoutExtension(files(i + 卷軸.value - 1))
                     ElseIf i = 2 Then
-                        Label7.Text = IO.Path.GetFileNameWithoutExtension(MyProfile(i + 卷軸.value - 1))
+                        Label7.Text = IO.Path.GetFileNameWithoutExtension(files(i + 卷軸.value - 1))
                     Else
-                        Label8.Text = IO.Path.GetFileNameWithoutExtension(MyProfile(i + 卷軸.value - 1))
+                        Label8.Text = IO.Path.GetFileNameWithoutExtension(files(i + 卷軸.value - 1))
                     End If
                 End If
             Next

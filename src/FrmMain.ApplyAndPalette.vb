@@ -783,7 +783,7 @@ Partial Public Class FrmMain
         End If
         If (e.X > 10 And e.X < 200 And e.Y > 2 And e.Y < 505) Then
             滑鼠所在項目 = 行
-            滑鼠所在項目1 = 0
+            滑鼠在新增按鈕 = 0
             If profile列表初次flag = 0 Then
                 profile列表初次flag = 1
                 profile列表Y值記錄 = 行
@@ -805,9 +805,9 @@ Partial Public Class FrmMain
             End If
             滑鼠所在項目上次繪製時間 = Now
             繪製profile列表()
-        ElseIf (e.X > 10 And e.X < 200 And e.Y > 525 And e.Y < 588) And 滑鼠所在項目1 = 0 Then
+        ElseIf (e.X > 10 And e.X < 200 And e.Y > 525 And e.Y < 588) And 滑鼠在新增按鈕 = 0 Then
             滑鼠所在項目 = -1
-            滑鼠所在項目1 = 1
+            滑鼠在新增按鈕 = 1
             ' The area below the list (Y 525..588) clears the row hover with -1 and resets
             ' profile列表初次flag, so the next entry into the list redraws it.
             profile列表初次flag = 0

@@ -14,18 +14,18 @@ Partial Public Class FrmMain
     ''' is 0, so blank steps sort first until the second pass.
     ''' </summary>
     Private Sub 排序巨集(ByRef 巨集 As ArrayList)
-        Dim my1, my2, my3 As my巨集
+        Dim 前項巨集, 後項巨集 As my巨集
         Select Case 目前正在編輯位置
             Case my位置.Button1
                 ' Nine passes of nine adjacent swaps are enough to fully order 10 items; the
                 ' strict greater-than keeps equal steps in their order.
                 For i2 As Integer = 0 To 8
                     For i As Integer = 0 To 8
-                        my1 = CType(巨集(i), my巨集)
-                        my2 = CType(巨集(i + 1), my巨集)
-                        If Val(my1.步驟) > Val(my2.步驟) Then
-                            巨集(i + 1) = my1
-                            巨集(i) = my2
+                        前項巨集 = CType(巨集(i), my巨集)
+                        後項巨集 = CType(巨集(i + 1), my巨集)
+                        If Val(前項巨集.步驟) > Val(後項巨集.步驟) Then
+                            巨集(i + 1) = 前項巨集
+                            巨集(i) = 後項巨集
 
                         End If
                     Next
@@ -35,11 +35,11 @@ Partial Public Class FrmMain
                 ' pass, so all empty entries end up last while the order of the others is kept.
                 For i2 As Integer = 0 To 8
                     For i As Integer = 0 To 8
-                        my1 = CType(巨集(i), my巨集)
-                        my2 = CType(巨集(i + 1), my巨集)
-                        If my1.步驟 = "" And my1.按鍵文字 = "" And my1.duration = "" And my1.repeat = "" And my1.delay = "" Then
-                            巨集(i + 1) = my1
-                            巨集(i) = my2
+                        前項巨集 = CType(巨集(i), my巨集)
+                        後項巨集 = CType(巨集(i + 1), my巨集)
+                        If 前項巨集.步驟 = "" And 前項巨集.按鍵文字 = "" And 前項巨集.duration = "" And 前項巨集.repeat = "" And 前項巨集.delay = "" Then
+                            巨集(i + 1) = 前項巨集
+                            巨集(i) = 後項巨集
                         End If
                     Next
                 Next
@@ -48,11 +48,11 @@ Partial Public Class FrmMain
             Case my位置.Button2
                 For i2 As Integer = 0 To 8
                     For i As Integer = 0 To 8
-                        my2 = CType(巨集(i), my巨集)
-                        my3 = CType(巨集(i + 1), my巨集)
-                        If Val(my2.步驟) > Val(my3.步驟) Then
-                            巨集(i + 1) = my2
-                            巨集(i) = my3
+                        前項巨集 = CType(巨集(i), my巨集)
+                        後項巨集 = CType(巨集(i + 1), my巨集)
+                        If Val(前項巨集.步驟) > Val(後項巨集.步驟) Then
+                            巨集(i + 1) = 前項巨集
+                            巨集(i) = 後項巨集
 
                         End If
                     Next
@@ -60,11 +60,11 @@ Partial Public Class FrmMain
 
                 For i2 As Integer = 0 To 8
                     For i As Integer = 0 To 8
-                        my2 = CType(巨集(i), my巨集)
-                        my3 = CType(巨集(i + 1), my巨集)
-                        If my2.步驟 = "" And my2.按鍵文字 = "" And my2.duration = "" And my2.repeat = "" And my2.delay = "" Then
-                            巨集(i + 1) = my2
-                            巨集(i) = my3
+                        前項巨集 = CType(巨集(i), my巨集)
+                        後項巨集 = CType(巨集(i + 1), my巨集)
+                        If 前項巨集.步驟 = "" And 前項巨集.按鍵文字 = "" And 前項巨集.duration = "" And 前項巨集.repeat = "" And 前項巨集.delay = "" Then
+                            巨集(i + 1) = 前項巨集
+                            巨集(i) = 後項巨集
                         End If
                     Next
                 Next
@@ -74,11 +74,11 @@ Partial Public Class FrmMain
 
                 For i2 As Integer = 0 To 8
                     For i As Integer = 0 To 8
-                        my1 = CType(巨集(i), my巨集)
-                        my2 = CType(巨集(i + 1), my巨集)
-                        If Val(my1.步驟) > Val(my2.步驟) Then
-                            巨集(i + 1) = my1
-                            巨集(i) = my2
+                        前項巨集 = CType(巨集(i), my巨集)
+                        後項巨集 = CType(巨集(i + 1), my巨集)
+                        If Val(前項巨集.步驟) > Val(後項巨集.步驟) Then
+                            巨集(i + 1) = 前項巨集
+                            巨集(i) = 後項巨集
 
                         End If
                     Next
@@ -86,11 +86,11 @@ Partial Public Class FrmMain
 
                 For i2 As Integer = 0 To 8
                     For i As Integer = 0 To 8
-                        my1 = CType(巨集(i), my巨集)
-                        my2 = CType(巨集(i + 1), my巨集)
-                        If my1.步驟 = "" And my1.按鍵文字 = "" And my1.duration = "" And my1.repeat = "" And my1.delay = "" Then
-                            巨集(i + 1) = my1
-                            巨集(i) = my2
+                        前項巨集 = CType(巨集(i), my巨集)
+                        後項巨集 = CType(巨集(i + 1), my巨集)
+                        If 前項巨集.步驟 = "" And 前項巨集.按鍵文字 = "" And 前項巨集.duration = "" And 前項巨集.repeat = "" And 前項巨集.delay = "" Then
+                            巨集(i + 1) = 前項巨集
+                            巨集(i) = 後項巨集
                         End If
                     Next
                 Next

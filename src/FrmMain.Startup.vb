@@ -23,7 +23,7 @@ Partial Public Class FrmMain
         每行高度 = 74
         是否點選卷軸 = False
         滑鼠所在項目 = -1
-        滑鼠所在項目1 = 0
+        滑鼠在新增按鈕 = 0
         目前按下的profile位置 = -1
         滑鼠所在巨集項目 = -1
         錄製項目 = 0

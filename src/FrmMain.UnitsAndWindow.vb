@@ -573,7 +573,7 @@ Partial Public Class FrmMain
 
     Private Sub PanelProfileList_MouseLeave(sender As Object, e As EventArgs) Handles PanelProfileList.MouseLeave
         滑鼠所在項目 = -1
-        滑鼠所在項目1 = 0
+        滑鼠在新增按鈕 = 0
         profile列表初次flag = 0
         ' The hover state is always cleared, but the list is redrawn at most once every 100
         ' milliseconds.

@@ -69,7 +69,7 @@ Partial Public Class FrmMain
     Private 上次卷軸點選座標 As Integer
     Private 上次滾輪座標 As Integer
     Private 滑鼠所在項目 As Integer
-    Private 滑鼠所在項目1 As Integer
+    Private 滑鼠在新增按鈕 As Integer
     Private 滑鼠所在項目上次繪製時間 As Date
     Private 目前按下的profile位置 As Integer
     Private 滑鼠所在巨集項目 As Integer
