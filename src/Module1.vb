@@ -65,7 +65,7 @@ Module Module1
     ''' 6.
     ''' </summary>
     Public profileLED內容(8 - 1) As Integer
-    Public msg1 As String = ""
+    Public 檔案錯誤訊息 As String = ""
     Private 對話方塊標題 As String = "Liberator Control Center"
     Public Structure my卷軸
         Public Max As Integer
@@ -538,11 +538,11 @@ Module Module1
             Str = Str + profileLED內容(6).ToString
             sw.WriteLine(Str)
         Catch ex As Exception
-            ' msg1 holds the message only while the dialog is open and is reset to "" once it
+            ' 檔案錯誤訊息 holds the message only while the dialog is open and is reset to "" once it
             ' closes.
-            msg1 = "write error"
+            檔案錯誤訊息 = "write error"
             msg.ShowDialog()
-            msg1 = ""
+            檔案錯誤訊息 = ""
         End Try
 
         ' Close runs after the Catch. A failed write still leaves a closed file holding the lines
@@ -619,9 +619,9 @@ Module Module1
             sw.WriteLine(Str)
 
         Catch ex As Exception
-            msg1 = "write error"
+            檔案錯誤訊息 = "write error"
             msg.ShowDialog()
-            msg1 = ""
+            檔案錯誤訊息 = ""
         End Try
 
         sw.Close()
@@ -725,9 +725,9 @@ Module Module1
             sw.WriteLine(Str)
 
         Catch ex As Exception
-            msg1 = "write error"
+            檔案錯誤訊息 = "write error"
             msg.ShowDialog()
-            msg1 = ""
+            檔案錯誤訊息 = ""
         End Try
 
         sw.Close()
@@ -877,9 +877,9 @@ Module Module1
             ' Every failure ends here. A short file makes ReadLine return Nothing, and Split then
             ' throws. A row with fewer than seven fields throws as well. Nothing is rolled back:
             ' rows, names and LED values read before the failing line keep their new values.
-            msg1 = "read error"
+            檔案錯誤訊息 = "read error"
             msg.ShowDialog()
-            msg1 = ""
+            檔案錯誤訊息 = ""
         End Try
         ' The reader is closed after the Catch, so the file is released after a failed read too.
         sr.Close()

@@ -1,10 +1,10 @@
 ''' <summary>
-''' Shows Module1.msg1 when the file code set it, else FrmMain.Msg, and closes on OK.
+''' Shows Module1.檔案錯誤訊息 when the file code set it, else FrmMain.Msg, and closes on OK.
 ''' </summary>
 Public Class PopMsg
 
     Protected Overridable Function 取得訊息() As String
-        If msg1 <> "" Then Return msg1
+        If 檔案錯誤訊息 <> "" Then Return 檔案錯誤訊息
         Return FrmMain.Msg
     End Function
 
