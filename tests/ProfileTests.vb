@@ -116,8 +116,9 @@ Public Class ProfileTests
         Assert.True(Until(Function() CType(Field("卷軸"), my卷軸).value = 1, 3))
         XDo("click 5")
         Assert.True(Until(Function() CType(Field("卷軸"), my卷軸).value = 2, 3))
-        ' Dragging the thumb back to the top shows the first rows again.
-        Raise(Form.PanelProfileList, "MouseDown", Mouse(240, 400))
+        ' Pressed at the foot of the track and dragged to its top, the thumb shows the first rows
+        ' again, however many profiles earlier tests left.
+        Raise(Form.PanelProfileList, "MouseDown", Mouse(240, 504))
         Raise(Form.PanelProfileList, "MouseMove", Mouse(240, 0))
         Raise(Form.PanelProfileList, "MouseUp", Mouse(240, 0))
         Assert.Equal(1, CType(Field("卷軸"), my卷軸).value)
